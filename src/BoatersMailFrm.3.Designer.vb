@@ -1,0 +1,4 @@
+Partial Class BoatersMailFrm
+    Inherits System.Windows.Forms.Form
+
+End Class
