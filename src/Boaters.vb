@@ -483,7 +483,7 @@ Module Boaters
         End If
         UtcTime = System.DateTime.UtcNow
         MyMonth = LTrim(Str(Month(UtcTime)))
-        MyDay = LTrim(Str(Day(UtcTime)))
+        MyDay = LTrim(Str(DateAndTime.Day(UtcTime)))
         MyYear = LTrim(Str(Year(UtcTime)))
         MyTime = LTrim(Str(Hour(UtcTime)))
         MyMinute = LTrim(Str(Minute(UtcTime)))
@@ -940,7 +940,7 @@ Module Boaters
         MonArr(12) = "Dec"
         UtcTime = System.DateTime.UtcNow
         MyMonth = LTrim(Str(Month(UtcTime)))
-        MyDay = LTrim(Str(Day(UtcTime)))
+        MyDay = LTrim(Str(DateAndTime.Day(UtcTime)))
         MyYear = LTrim(Str(Year(UtcTime)))
         MyHour = LTrim(Str(Hour(UtcTime)))
         MyMinute = LTrim(Str(Minute(UtcTime)))
@@ -1044,5 +1044,148 @@ Module Boaters
             AgwConPath = Nothing
             BoatersMailFrm.AgwBeaconTimer.Enabled = False
         End If
+    End Sub
+    ''' <summary>
+    ''' Writes BelvaRo.ini in the [020] layout that BoatersMailFrm_Load reads back line by line.
+    ''' </summary>
+    Public Sub WriteIni()
+        Dim X As Short = FreeFile()
+        Dim Y As Short
+        Dim Line As String
+        '#0 Modem Port and Setup Info.
+        '#1 JbFileName
+        '#2 MyCall
+        '#3 My Alias
+        '#4 My ComNum
+        '#5 My Xflow
+        '#6 My Echo
+        '#7 My Bits
+        '#8 My Parity
+        '#9 My StopBits
+        '#10 My BBS
+        '#11 My Hierarchical Address
+        '#12 My WinLink
+        '#13 My GateWay
+        '#14 BbsTypeConnect
+        '#15 BBS Connect command
+        '#16 WinTypeConnect
+        '#17 Win Connect command
+        '#18 GateTypeConnect
+        '#19 Gate Connect Command
+
+        ' Output mode rewrites the file from the start.
+        FileOpen(X, My.Application.Info.DirectoryPath & "\BelvaRo.ini", OpenMode.Output)
+        PrintLine(X, "[020]")
+        ' Saves the last number used; on exit, after all four folders have been renumbered.
+        PrintLine(X, JbFileName)
+        PrintLine(X, MyCall)
+        PrintLine(X, MyAlias)
+        PrintLine(X, MyComNum)
+        PrintLine(X, MyXflow)
+        PrintLine(X, MyEcho)
+        PrintLine(X, MyBits)
+        PrintLine(X, MyParity)
+        PrintLine(X, MyStopBits)
+        PrintLine(X, MyBBS)
+        PrintLine(X, MyHierarchicalAdd)
+        ' An empty value is written as "BLANK" so the line is not left empty.
+        If MyWinLink = "" Then
+            PrintLine(X, "BLANK")
+        Else
+            PrintLine(X, MyWinLink)
+        End If
+        If MyGateWay = "" Then
+            PrintLine(X, "BLANK")
+        Else
+            PrintLine(X, MyGateWay)
+        End If
+
+        'write the BBS default Setup values to Belvaro.ini
+        PrintLine(X, BbsTypeConnect)
+        Select Case BbsTypeConnect
+            Case "DIGIPEATER", "FLEX"
+                ' Concatenating onto Nothing acts as "", so ("A","B") gives "A/B/" with a
+                ' trailing slash.
+                Line = Nothing
+                For Y = 0 To UBound(BbsNode)
+                    Line = Line & BbsNode(Y) & "/"
+                Next Y
+                PrintLine(X, Line)
+            Case "NODES"
+                Line = Nothing
+                For Y = 0 To UBound(BbsNode)
+                    Line = Line & BbsNode(Y) & "/"
+                Next Y
+                PrintLine(X, Line)
+                Line = Nothing
+                For Y = 0 To UBound(BbsNodeDisCmd)
+                    Line = Line & BbsNodeDisCmd(Y) & "/"
+                Next Y
+                PrintLine(X, Line)
+                Line = Nothing
+                For Y = 0 To UBound(BbsNodePrompt)
+                    Line = Line & BbsNodePrompt(Y) & "/"
+                Next Y
+                PrintLine(X, Line)
+        End Select
+
+        'write the WIN (WinLink) default Setup values to Belvaro.ini
+        If Not MyWinLink = Nothing Then
+            PrintLine(X, WinTypeConnect)
+            Select Case WinTypeConnect
+                Case "DIGIPEATER", "FLEX"
+                    Line = Nothing
+                    For Y = 0 To UBound(WinNode)
+                        Line = Line & WinNode(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+                Case "NODES"
+                    Line = Nothing
+                    For Y = 0 To UBound(WinNode)
+                        Line = Line & WinNode(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+                    Line = Nothing
+                    For Y = 0 To UBound(WinNodeDisCmd)
+                        Line = Line & WinNodeDisCmd(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+                    Line = Nothing
+                    For Y = 0 To UBound(WinNodePrompt)
+                        Line = Line & WinNodePrompt(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+            End Select
+        End If
+
+        'write the GATE (GateWay) default Setup values to Belvaro.ini
+        If Not MyGateWay = Nothing Then
+            PrintLine(X, GateTypeConnect)
+            Select Case GateTypeConnect
+                Case "DIGIPEATER", "FLEX"
+                    Line = Nothing
+                    For Y = 0 To UBound(GateNode)
+                        Line = Line & GateNode(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+                Case "NODES"
+                    Line = Nothing
+                    For Y = 0 To UBound(GateNode)
+                        Line = Line & GateNode(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+                    Line = Nothing
+                    For Y = 0 To UBound(GateNodeDisCmd)
+                        Line = Line & GateNodeDisCmd(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+                    Line = Nothing
+                    For Y = 0 To UBound(GateNodePrompt)
+                        Line = Line & GateNodePrompt(Y) & "/"
+                    Next Y
+                    PrintLine(X, Line)
+            End Select
+        End If
+        FileClose(X)
     End Sub
 End Module

@@ -1941,6 +1941,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                         If InStr(Boaters.AgwResponce, "SCS-READY") <> Nothing Then ' gateway is ready
 
                             Dim TempFileSend As String
+                            Dim sendBytes As Byte()
                             For Each TempFileSend In Directory.GetFiles(Boaters.DataDirPath & "\outbox\", "*.bmf")
 
                                 FileNum = FreeFile()
@@ -1960,7 +1961,6 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                                     strtx = strtx + Chr(13)
 
-                                    Dim sendBytes As Byte()
                                     sendBytes = System.Text.Encoding.ASCII.GetBytes(strtx)
                                     AgwpePort1.SendAX25Data(Byte.Parse(Boaters.MyAgwPortNum) - 1, MyCall, Conbyepath, sendBytes)
 
@@ -1982,7 +1982,6 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                             strtx = strtx + Chr(13)
 
-                            Dim sendBytes As Byte()
                             sendBytes = System.Text.Encoding.ASCII.GetBytes(strtx)
                             AgwpePort1.SendAX25Data(Byte.Parse(Boaters.MyAgwPortNum) - 1, MyCall, Conbyepath, sendBytes)
                             Recsendmail("SENDMAIL")

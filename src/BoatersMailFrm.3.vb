@@ -25,6 +25,17 @@ Partial Public Class BoatersMailFrm
     ''' prints.
     ''' </summary>
     Private PrintChar As Integer
+    ' Session state of the serial (.5) and AGW (.10) mail exchanges; each line pairs the two
+    ' transports' names for the same thing.
+    Private JbFileName2, FileNum As Short
+    Private JbFileName3, msgfile2 As Short
+    Private FilesSent, MailStep As Short
+    Private MsgBaseName, sgn2 As String
+    Private rname, GLSetBBS As String
+    Private TempRxCnt1, MsgIndex As Short
+    Private ListOfW2kMsg(), su() As String
+    Private eFilenameStr, wtbLine As String
+    Private LoginStr, BodyStr, promptsign, Drompt As String
 
 #End Region
 

@@ -9,6 +9,10 @@ Public Class DocCtrl
         AddHandler AddTextBoxCmd.Click, AddressOf AddTextBoxCmd_Click
     End Sub
 
+    Private Sub AddTextBoxCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        My.Forms.DocumentFrm.NewBox()
+    End Sub
+
     Private Sub TextBoxWidth_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxWidth.ValueChanged
 
         ' The Decimal is narrowed to Integer; the designer's Maximum of 100000 keeps it in range.

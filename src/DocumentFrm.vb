@@ -102,7 +102,7 @@ Public Class DocumentFrm
             FileOpen(FilePointer, Boaters.FormFilePath, OpenMode.Input)
             FrmFilename = LineInput(FilePointer)
             While Not EOF(FilePointer)
-                FrmTextBox = New TextBox
+                FrmTextBox = NewBox()
                 ' Each size line is converted to Integer on assignment, so a non-numeric line
                 ' throws here.
                 Sizes = LineInput(FilePointer)
@@ -136,18 +136,25 @@ Public Class DocumentFrm
                 ' Point is a structure, so the box keeps its own copy and Temp can be reused for
                 ' the next record.
                 FrmTextBox.Location = Temp
-                FrmTextBox.Multiline = True
-                FrmTextBox.WordWrap = False
-
-                FrmTextBox.BackColor = Color.LightGreen
-                Panel1.Controls.Add(FrmTextBox)
-                ' Clicking a box makes it the one that the panel's drag and drop handlers move.
-                AddHandler FrmTextBox.Click, AddressOf JbText
             End While
             FileClose(FilePointer)
         End If
 
     End Sub
+    ''' <summary>
+    ''' A new box on the panel, as the saved boxes and the form editor's Add TextBox make it.
+    ''' </summary>
+    Public Function NewBox() As TextBox
+        Dim FrmTextBox As New TextBox
+        FrmTextBox.Multiline = True
+        FrmTextBox.WordWrap = False
+
+        FrmTextBox.BackColor = Color.LightGreen
+        Panel1.Controls.Add(FrmTextBox)
+        ' Clicking a box makes it the one that the panel's drag and drop handlers move.
+        AddHandler FrmTextBox.Click, AddressOf JbText
+        Return FrmTextBox
+    End Function
     '==============================================================================
     '   - Purpose:   Print Screen From Here On Are The Rotines For Printer
     '   - Called By: Private Sub
