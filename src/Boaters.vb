@@ -149,8 +149,8 @@ Module Boaters
                 DateTxt = GetSendDate()
                 BoatersMailFrm.ReadTxt.Text = ""
                 BoatersMailFrm.ReadTxt.LoadFile(DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, RichTextBoxStreamType.PlainText)
-                BoatersMailFrm.ReadTxt.Find(vbCrLf)
-                BoatersMailFrm.ReadTxt.SelectedText = vbCrLf & "Date: " & DateTxt & vbCrLf
+                BoatersMailFrm.ReadTxt.Select(Len(BoatersMailFrm.ReadTxt.Lines(0)), 0)
+                BoatersMailFrm.ReadTxt.SelectedText = vbCrLf & "Date: " & DateTxt
                 BoatersMailFrm.ReadTxt.SaveFile(DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, RichTextBoxStreamType.PlainText)
                 BoatersMailFrm.ReadTxt.Text = ""
             End If
@@ -310,8 +310,8 @@ Module Boaters
                         DateTxt = GetSendDate()
                         BoatersMailFrm.ReadTxt.Text = ""
                         BoatersMailFrm.ReadTxt.LoadFile(DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, RichTextBoxStreamType.PlainText)
-                        BoatersMailFrm.ReadTxt.Find(vbCrLf)
-                        BoatersMailFrm.ReadTxt.SelectedText = vbCrLf & "Date: " & DateTxt & vbCrLf
+                        BoatersMailFrm.ReadTxt.Select(Len(BoatersMailFrm.ReadTxt.Lines(0)), 0)
+                        BoatersMailFrm.ReadTxt.SelectedText = vbCrLf & "Date: " & DateTxt
                         BoatersMailFrm.ReadTxt.SaveFile(DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, RichTextBoxStreamType.PlainText)
                         BoatersMailFrm.ReadTxt.Text = ""
                     End If
@@ -799,7 +799,7 @@ Module Boaters
             FileName = DataDirPath & "\outbox\" & JbFileName & ".bmf"
         Else
             For Each GridRow In BoatersMailFrm.Data1.SelectedRows
-                FileName = GridRow.Cells(3).Value
+                FileName = DataDirPath & "\outbox\" & GridRow.Cells(3).Value & ".bmf"
             Next
         End If
         FileNumber = FreeFile()

@@ -106,6 +106,7 @@ Partial Class EdFwdRepFrm
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.CreateMailTxt.Font = New System.Drawing.Font("Courier New", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CreateMailTxt.ContextMenuStrip = Me.PopMenu
         Me.CreateMailTxt.Location = New System.Drawing.Point(21, 148)
         Me.CreateMailTxt.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.CreateMailTxt.Name = "CreateMailTxt"

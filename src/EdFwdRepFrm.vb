@@ -93,7 +93,7 @@ Public Class EdFwdRepFrm
         Dispose()
     End Sub
 
-    Private Sub CreateMailTxt_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub CreateMailTxt_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles CreateMailTxt.MouseUp
         ' MouseButtons.Right is &H200000 and Left is &H100000, so this division gives 2 for a
         ' right click and 1 for a left click.
         Dim button As Short = eventArgs.Button \ &H100000

@@ -11,7 +11,7 @@ Namespace My
         ''' enabling again the windows it disabled, so once the loop is idle the top dialog still
         ''' shown is enabled, or every window when no dialog is left.
         ''' </summary>
-        Private Sub EnableAfterDispose(ByVal sender As Object, ByVal e As EventArgs)
+        Friend Sub EnableAfterDispose(ByVal sender As Object, ByVal e As EventArgs)
             Dim Top As Form = Nothing
             For Each OpenForm As Form In System.Windows.Forms.Application.OpenForms
                 If OpenForm.Modal AndAlso OpenForm.Visible Then Top = OpenForm

@@ -5,7 +5,7 @@ Public Class StartTests
     Public Sub StartReadsSettingsAndListsInbox()
         ResetData()
         WriteSettings("DIRECT")
-        File.WriteAllLines(DataFile("inbox", "1.bmf"), {"SP ", "BelvaRo", "From: ka6abc@w0bbs.#nca", "Date: Wed, 05 Mar 2003 15:22:11", "To: N0CALL", "Subject: Hello", "", "Body"})
+        WriteLines(DataFile("inbox", "1.bmf"), "SP ", "BelvaRo", "From: ka6abc@w0bbs.#nca", "Date: Wed, 05 Mar 2003 15:22:11", "To: N0CALL", "Subject: Hello", "", "Body")
         Dim Main = StartMain()
         Assert.Equal(7S, Boaters.JbFileName)
         Assert.Equal("N0CALL", Boaters.MyCall)
