@@ -29,9 +29,10 @@ Public Class MailTests
     Public Sub ReadShowsSelectedMailAndSavesAttachment()
         ResetData()
         WriteSettings("DIRECT")
-        File.WriteAllLines(DataFile("inbox", "1.bmf"), {"SP ", "BelvaRo", "From: alice@w0bbs", "Date: Wed, 05 Mar 2003 15:22:11", "To: n0call@w0bbs", "CC: carol@w2bbs", "Subject: Chart", "MIME-version: 1.0",
+        WriteLines(DataFile("inbox", "1.bmf"), "SP ", "BelvaRo", "From: alice@w0bbs", "Date: Wed, 05 Mar 2003 15:22:11", "To: n0call@w0bbs", "CC: carol@w2bbs", "Subject: Chart", "MIME-version: 1.0",
             "Content-type: multipart/mixed; boundary=""XYZ""", "", "--XYZ", "Content-type: text/plain; charset=US-ASCII", "", "See the chart.", "", "--XYZ", "Content-type: Application/Octet-stream;", " name=""chart.bin""",
-            "Content-transfer-encoding: BASE64", "Content-disposition: attachment; filename=""chart.bin""", "", Convert.ToBase64String({1, 2, 3, 250}), "--XYZ--", "/EX"})
+            "Content-transfer-encoding: BASE64", "Content-disposition: attachment; filename=""chart.bin""", "", Convert.ToBase64String({1, 2, 3, 250}), "--XYZ--", "/EX")
+        PutMail("inbox", 2, "bob@w1bbs", "Fuel", "Need diesel.")
         Dim Main = StartMain()
         Pick(Main, 0)
         Dim Shown As New List(Of String)
@@ -41,10 +42,15 @@ Public Class MailTests
                                 R.AttachedLst.SelectedIndex = 0
                                 AnswerFileDialog(DataFile("log", "saved.bin"))
                                 Click(R.AttachedLst, "OnDoubleClick")
+                                R.UpDown1.Value = 1
+                                For Each Pass In {1, 2}
+                                    GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(R.UpDown1, {New ScrollEventArgs(ScrollEventType.SmallIncrement, 1)})
+                                Next
+                                Shown.Add(R.FromTxt.Text & "|" & R.ReadMailTxt.Text.Trim())
                                 R.CloseCmd.PerformClick()
                             End Sub)
         Click(Main.Data1, "OnDoubleClick")
-        Assert.Equal({"alice@w0bbs", "carol@w2bbs", "Chart", "See the chart.", "chart.bin"}, Shown)
+        Assert.Equal({"alice@w0bbs", "carol@w2bbs", "Chart", "See the chart.", "chart.bin", "bob@w1bbs|Need diesel."}, Shown)
         Assert.Equal(New Byte() {1, 2, 3, 250}, File.ReadAllBytes(DataFile("log", "saved.bin")))
     End Sub
 
