@@ -155,6 +155,7 @@ Partial Class BoatersMailFrm
         '
         'ToolBarMenu
         '
+        Me.ToolBarMenu.Checked = True
         Me.ToolBarMenu.Name = "ToolBarMenu"
         Me.ToolBarMenu.Size = New System.Drawing.Size(130, 24)
         Me.ToolBarMenu.Text = "&Toolbar"

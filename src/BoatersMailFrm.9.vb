@@ -77,10 +77,10 @@ Partial Public Class BoatersMailFrm
             ' text, and a count of 0 skips the block. The bound is read once, before the loop
             ' starts.
             For x = 1 To CLng(LineInput(F2))
-                NtsFrm.AddresseTxt.AppendText(LineInput(F2) + Chr(13) + Chr(10))
+                NtsFrm.AddresseTxt.AppendText(If(x > 1, vbCrLf, "") & LineInput(F2))
             Next
             For x = 1 To CLng(LineInput(F2))
-                NtsFrm.MsgTxt.AppendText(LineInput(F2) + Chr(13) + Chr(10))
+                NtsFrm.MsgTxt.AppendText(If(x > 1, vbCrLf, "") & LineInput(F2))
             Next
             NtsFrm.SignatureTxt.Text = LineInput(F2)
             ' Read the REC infomation from MSG in disk file
@@ -102,12 +102,12 @@ Partial Public Class BoatersMailFrm
             ' Read ALL the ORGIN DELV data in MSG in disk file
             For x = 1 To CLng(LineInput(F2))
                 t = LineInput(F2)
-                If t <> "NONE" Then NtsFrm.OrgInfoTxt.AppendText(t + Chr(13) + Chr(10))
+                If t <> "NONE" Then NtsFrm.OrgInfoTxt.AppendText(If(x > 1, vbCrLf, "") & t)
             Next
             ' Read ALL the DELV VIA in MSG in disk file
             For x = 1 To CLng(LineInput(F2))
                 t = LineInput(F2)
-                If t <> "NONE" Then NtsFrm.DlvdTxt.AppendText(t + Chr(13) + Chr(10))
+                If t <> "NONE" Then NtsFrm.DlvdTxt.AppendText(If(x > 1, vbCrLf, "") & t)
             Next
             FileClose(F2)
             NtsFrm.Text = "Edit/Read Formated Message"

@@ -120,15 +120,15 @@ Public Class DocumentFrm
                 If (FrmFilename = "Blank") Then
                     FrmTextBox.Text = " "
                 Else
-                    ' Every text line, including the last, gets a trailing vbCrLf. For example,
-                    ' "A" and "B" become "A" & vbCrLf & "B" & vbCrLf.
-                    Path = Path & FrmFilename & vbCrLf
+                    ' The text lines are joined with vbCrLf. For example, "A" and "B" become "A" &
+                    ' vbCrLf & "B", which SaveFormCmd writes back as the same two lines.
+                    Path = Path & FrmFilename
                     ' If "End-Of-Text" is missing, LineInput reads past the end of the file and
                     ' throws.
                     While (FrmFilename <> "End-Of-Text")
                         FrmFilename = LineInput(FilePointer)
                         If (FrmFilename <> "End-Of-Text") Then
-                            Path = Path & FrmFilename & vbCrLf
+                            Path = Path & vbCrLf & FrmFilename
                         End If
                     End While
                     FrmTextBox.Text = Path

@@ -15,16 +15,14 @@ Public Class MacroFrm
 
     Private Sub OkCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkCmd.Click
 
-        ' An empty list is never written, so deleting every macro leaves the old file unchanged.
-        If MacroLst.Items.Count <> 0 Then
-            Dim FreeUnit1 As Short = FreeFile()
-            FileOpen(FreeUnit1, My.Application.Info.DirectoryPath & "\Macro.txt", OpenMode.Output)
-            Dim LCtr As Long
-            For LCtr = 0 To MacroLst.Items.Count - 1
-                PrintLine(FreeUnit1, MacroLst.Items(LCtr))
-            Next LCtr
-            FileClose()
-        End If
+        ' An empty list is written too, so deleting every macro empties the file.
+        Dim FreeUnit1 As Short = FreeFile()
+        FileOpen(FreeUnit1, My.Application.Info.DirectoryPath & "\Macro.txt", OpenMode.Output)
+        Dim LCtr As Long
+        For LCtr = 0 To MacroLst.Items.Count - 1
+            PrintLine(FreeUnit1, MacroLst.Items(LCtr))
+        Next LCtr
+        FileClose()
 
         ' The form is minimized, not closed, so the list stays in memory.
         Me.WindowState = FormWindowState.Minimized

@@ -129,6 +129,16 @@ Public Module TestData
     End Sub
 
     ''' <summary>
+    ''' Answers the next InputBox (Mono shows it as a plain Form) with that text.
+    ''' </summary>
+    Public Sub AnswerInputBox(ByVal Answer As String)
+        WhenOpen("Form", Sub(Box)
+                             Box.Controls.OfType(Of TextBox).First().Text = Answer
+                             Press(Box, "OK")
+                         End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Answers the next message box with the button of that text (its first button when none is
     ''' given) and returns what it said: its caption, then its text.
     ''' </summary>
