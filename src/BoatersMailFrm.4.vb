@@ -176,11 +176,11 @@ Partial Public Class BoatersMailFrm
         If Not My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\signature.txt") = False Then
             B = FreeFile()
             FileOpen(B, DataDirPath & "\signature.txt", OpenMode.Input)
-            ' MailHoldTxt is used only as a scratch buffer. Each line gets a vbCrLf, so "A" and
-            ' "B" give "A" & vbCrLf & "B" & vbCrLf.
+            ' MailHoldTxt is used only as a scratch buffer. The lines are joined with vbCrLf, so
+            ' "A" and "B" give "A" & vbCrLf & "B", which SigFrm saves back as the same two lines.
             While EOF(B) = False
                 LineHold = LineInput(B)
-                MailHoldTxt.Text = MailHoldTxt.Text & LineHold & vbCrLf
+                MailHoldTxt.Text = MailHoldTxt.Text & If(MailHoldTxt.Text = "", "", vbCrLf) & LineHold
             End While
             Signature = MailHoldTxt.Text
             ' The buffer is cleared so the signature text does not stay in the control.

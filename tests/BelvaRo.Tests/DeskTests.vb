@@ -133,6 +133,11 @@ Public Class DeskTests
                                   End Sub)
         Main.NewMailMenu_Click(Nothing, Nothing)
         Assert.Equal(" " & vbCrLf & "73 de N0CALL", Body)
+        Restart()
+        Main = StartMain()
+        WhenOpen("SigFrm", Sub(Form) DirectCast(Form, SigFrm).SaveCmd.PerformClick())
+        Main.SignatureMenu_Click(Nothing, Nothing)
+        Assert.Equal("73 de N0CALL" & vbCrLf, File.ReadAllText(DataFile("signature.txt")))
     End Sub
 
     <Fact>
