@@ -250,6 +250,12 @@ Partial Public Class BoatersMailFrm
             PrtMarginTop = .Margins.Top
         End With
 
+        ' Drawn in points, so the hundredths of an inch above are turned into points. Under Mono,
+        ' text drawn in other page units comes out larger than MeasureString reports, and the
+        ' lines counted for a page then run off its bottom.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        PrtHeight = PrtHeight * 0.72 : PrtWidth = PrtWidth * 0.72 : PrtMarginLeft = PrtMarginLeft * 0.72 : PrtMarginTop = PrtMarginTop * 0.72
+
         ' Change Height and Width if landscape
         Dim tmpInt As Integer
 

@@ -6,6 +6,7 @@ Imports BelvaRo.My
 ''' </summary>
 Public Module TestData
     Private IdleHooked As Boolean
+    Private ReadOnly Waiting As New List(Of Timer)
     Public ReadOnly Folders() As String = {"inbox", "outbox", "sent", "trash", "temp", "formsgin", "formsgout", "log", "bbs"}
 
     Public Function DataFile(ByVal ParamArray Parts() As String) As String
@@ -17,6 +18,10 @@ Public Module TestData
     ''' start-up hook that enables windows again after a disposed dialog.
     ''' </summary>
     Public Sub Restart()
+        For Each Clock In Waiting
+            Clock.Dispose()
+        Next
+        Waiting.Clear()
         FileSystem.FileClose()
         For Each OpenForm As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
             OpenForm.Dispose()
@@ -100,6 +105,7 @@ Public Module TestData
                                    Dim Shown = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.GetType().Name = TypeName AndAlso F.Visible)
                                    If Shown Is Nothing Then Exit Sub
                                    Clock.Stop()
+                                   Waiting.Remove(Clock)
                                    Try
                                        Act(Shown)
                                    Catch ex As Exception
@@ -107,6 +113,7 @@ Public Module TestData
                                        Shown.Dispose()
                                    End Try
                                End Sub
+        Waiting.Add(Clock)
         Clock.Start()
     End Sub
 
