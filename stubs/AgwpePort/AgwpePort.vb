@@ -127,6 +127,16 @@ Public Class AgwpePort
 
     Private Sub SendFrame(ByVal RadioPortNum As Byte, ByVal Kind As Char, ByVal CallFrom As String, ByVal CallTo As String, ByVal Data() As Byte)
         If Not IsOpen Then Throw New InvalidOperationException("The AGWPE port is not open.")
+        Dim Frame() As Byte = MakeFrame(RadioPortNum, Kind, CallFrom, CallTo, Data)
+        SyncLock WriteLock
+            Stream.Write(Frame, 0, Frame.Length)
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' One frame: the header, then the data (none when Data is Nothing).
+    ''' </summary>
+    Friend Shared Function MakeFrame(ByVal RadioPortNum As Byte, ByVal Kind As Char, ByVal CallFrom As String, ByVal CallTo As String, ByVal Data() As Byte) As Byte()
         If Data Is Nothing Then Data = New Byte() {}
         Dim Frame(35 + Data.Length) As Byte
         Frame(0) = RadioPortNum
@@ -136,12 +146,17 @@ Public Class AgwpePort
         PutCall(Frame, 18, CallTo)
         BitConverter.GetBytes(Data.Length).CopyTo(Frame, 28)
         Data.CopyTo(Frame, 36)
-        SyncLock WriteLock
-            Stream.Write(Frame, 0, Frame.Length)
-        End SyncLock
-    End Sub
+        Return Frame
+    End Function
 
-    Private Shared Function ReadFull(ByVal Source As NetworkStream, ByVal Count As Integer) As Byte()
+    ''' <summary>
+    ''' The call sign held in the header at Offset (8 call from, 18 call to).
+    ''' </summary>
+    Friend Shared Function CallAt(ByVal Header() As Byte, ByVal Offset As Integer) As String
+        Return Encoding.ASCII.GetString(Header, Offset, 10).TrimEnd(ChrW(0)).Trim()
+    End Function
+
+    Private Shared Function ReadFull(ByVal Source As IO.Stream, ByVal Count As Integer) As Byte()
         Dim Buffer(Count - 1) As Byte
         Dim Done As Integer = 0
         While Done < Count
@@ -152,15 +167,24 @@ Public Class AgwpePort
         Return Buffer
     End Function
 
+    ''' <summary>
+    ''' The next frame from the stream, or Nothing when the stream has ended.
+    ''' </summary>
+    Friend Shared Function ReadFrame(ByVal Source As IO.Stream) As AgwpeEventArgs
+        Dim Header() As Byte = ReadFull(Source, 36)
+        If Header Is Nothing Then Return Nothing
+        Dim Data() As Byte = ReadFull(Source, BitConverter.ToInt32(Header, 28))
+        If Data Is Nothing Then Return Nothing
+        Return New AgwpeEventArgs(Header, Data)
+    End Function
+
     Private Sub ReadFrames(ByVal State As Object)
         Dim Source As NetworkStream = State
         Try
             Do
-                Dim Header() As Byte = ReadFull(Source, 36)
-                If Header Is Nothing Then Exit Do
-                Dim Data() As Byte = ReadFull(Source, BitConverter.ToInt32(Header, 28))
-                If Data Is Nothing Then Exit Do
-                RaiseEvent FrameReceived(Me, New AgwpeEventArgs(Header, Data))
+                Dim Frame As AgwpeEventArgs = ReadFrame(Source)
+                If Frame Is Nothing Then Exit Do
+                RaiseEvent FrameReceived(Me, Frame)
             Loop
         Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is ObjectDisposedException
             ' The link was closed.

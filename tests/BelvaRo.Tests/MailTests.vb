@@ -44,7 +44,7 @@ Public Class MailTests
                                 Click(R.AttachedLst, "OnDoubleClick")
                                 R.UpDown1.Value = 1
                                 For Each Pass In {1, 2}
-                                    GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(R.UpDown1, {New ScrollEventArgs(ScrollEventType.SmallIncrement, 1)})
+                                    Click(R.UpDown1, "OnScroll", New ScrollEventArgs(ScrollEventType.SmallIncrement, 1))
                                 Next
                                 Shown.Add(R.FromTxt.Text & "|" & R.ReadMailTxt.Text.Trim())
                                 R.CloseCmd.PerformClick()
@@ -87,7 +87,7 @@ Public Class MailTests
                                     Dim Reply = DirectCast(Form, EdFwdRepFrm)
                                     Opened = Reply.ToTxt.Text & "|" & Reply.SubjectTxt.Text
                                     Reply.CreateMailTxt.Select(0, 4)
-                                    GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Reply.CreateMailTxt, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                                    Click(Reply.CreateMailTxt, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                     Opened &= "|" & (Reply.CreateMailTxt.ContextMenuStrip Is Reply.PopMenu) & "|" & Reply.CutMenu.Enabled
                                     Reply.CreateMailTxt.Text = "On my way." & Reply.CreateMailTxt.Text
                                     Reply.SendCmd.PerformClick()

@@ -107,7 +107,7 @@ Public Class PrintTests
         WriteLines(DataFile("log", "crew.FRM"), "Portrait", "10", "10", "200", "40", "Crew list", "End-Of-Text", "10", "80", "200", "40", "Blank")
         Dim Pages As String() = Nothing
         WhenOpen("DocumentFrm", Sub(Form)
-                                    GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(DirectCast(Form, DocumentFrm).Panel1, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                                    Click(DirectCast(Form, DocumentFrm).Panel1, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                     Pages = PrintedPages(Sub() MyProject.Forms.DocCtrl.PrintFormCmd.PerformClick())
                                     Form.Close()
                                 End Sub)
@@ -139,7 +139,7 @@ Public Class PrintTests
         Dim Errors = AnswerMsgBox()
         Dim Previewed As Integer
         WhenOpen("DocumentFrm", Sub(Form)
-                                    GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(DirectCast(Form, DocumentFrm).Panel1, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                                    Click(DirectCast(Form, DocumentFrm).Panel1, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                     WhenOpen("PrintPreviewDialog", Sub(Preview)
                                                                        Previewed = Preview.Controls.OfType(Of PrintPreviewControl).Count()
                                                                        Preview.Close()

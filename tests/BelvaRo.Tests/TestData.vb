@@ -75,10 +75,10 @@ Public Module TestData
     End Function
 
     ''' <summary>
-    ''' Clicks a control as the user does (or double-clicks it): its handlers run.
+    ''' Clicks a control as the user does (or raises another of its events): its handlers run.
     ''' </summary>
-    Public Sub Click(ByVal Target As Control, Optional ByVal Handler As String = "OnClick")
-        GetType(Control).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+    Public Sub Click(ByVal Target As Control, Optional ByVal Handler As String = "OnClick", Optional ByVal Args As EventArgs = Nothing)
+        Target.GetType().GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {If(Args, EventArgs.Empty)})
     End Sub
 
     ''' <summary>
@@ -124,6 +124,20 @@ Public Module TestData
         Dim Found = Window.Controls.Cast(Of Control).Concat(Window.Controls.Cast(Of Control).SelectMany(Function(C) C.Controls.Cast(Of Control))).OfType(Of Button).First(Function(B) B.Text.Replace("&", "") = ButtonText)
         Found.PerformClick()
     End Sub
+
+    ''' <summary>
+    ''' Lets the program run, its dialogs and the work it hands to the window thread (Invoke)
+    ''' included, until the condition holds; false when it does not within the seconds given.
+    ''' </summary>
+    Public Function WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 15) As Boolean
+        Dim Deadline As Date = Date.Now.AddSeconds(Seconds)
+        Do Until Condition()
+            If Date.Now > Deadline Then Return False
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
 
     ''' <summary>
     ''' Answers the next file dialog with that file name.

@@ -175,7 +175,7 @@ Public Class ToolsTests
                                       Click(Orientation.LandScapeChk)
                                       WhenOpen("DocumentFrm", Sub(Shown)
                                                                   Dim Document = DirectCast(Shown, DocumentFrm)
-                                                                  GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Document.Panel1, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                                                                  Click(Document.Panel1, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                                                   Dim Tools = MyProject.Forms.DocCtrl
                                                                   For Each Box In {"Name", "Date", "Spare"}
                                                                       Tools.AddTextBoxCmd.PerformClick()
@@ -202,7 +202,7 @@ Public Class ToolsTests
         WhenOpen("DocumentFrm", Sub(Shown)
                                     Dim Document = DirectCast(Shown, DocumentFrm)
                                     Opened = String.Join(";", Document.Panel1.Controls.Cast(Of Control).Select(Function(C) C.Bounds.ToString() & "=" & C.Text))
-                                    GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Document.Panel1, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                                    Click(Document.Panel1, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                     AnswerFileDialog(DataFile("log", "again.FRM"))
                                     MyProject.Forms.DocCtrl.SaveFormCmd.PerformClick()
                                     Document.Close()
@@ -244,7 +244,7 @@ Public Class ToolsTests
         Dim Counts As New List(Of String)
         For Each Message In {"Arrived safely at noon.", "Arrived safely." & vbCrLf & vbCrLf & "Love, Pat", ""}
             Nts.MsgTxt.Text = Message
-            GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Nts.MsgTxt, {EventArgs.Empty})
+            Click(Nts.MsgTxt, "OnLostFocus", EventArgs.Empty)
             Counts.Add(Nts.CheckTxt.Text)
         Next
         Assert.Equal({"4", "5", "0"}, Counts)
