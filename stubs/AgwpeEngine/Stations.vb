@@ -47,7 +47,15 @@ Public Class EchoStation
             OnLink.Send("73 de " & CallSign & vbCr)
             OnLink.Leave()
         ElseIf Line.Contains("Send Text File Now") Then
-            OnLink.Send("TEXT" & vbCr & "A text file from " & CallSign & " for " & OnLink.Caller & "." & vbCr & "/EX" & vbCr)
+            ' As the operator at the far end would, it starts a moment after the request.
+            Dim Sender As New Threading.Thread(Sub()
+                                                   Threading.Thread.Sleep(1000)
+                                                   SyncLock Gate
+                                                       OnLink.Send("TEXT" & vbCr & "A text file from " & CallSign & " for " & OnLink.Caller & "." & vbCr & "/EX" & vbCr)
+                                                   End SyncLock
+                                               End Sub)
+            Sender.IsBackground = True
+            Sender.Start()
         Else
             OnLink.Send(CallSign & "} " & Line & vbCr)
         End If

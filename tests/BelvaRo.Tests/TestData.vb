@@ -77,7 +77,7 @@ Public Module TestData
     ''' <summary>
     ''' Clicks a control as the user does (or raises another of its events): its handlers run.
     ''' </summary>
-    Public Sub Click(ByVal Target As Control, Optional ByVal Handler As String = "OnClick", Optional ByVal Args As EventArgs = Nothing)
+    Public Sub Click(ByVal Target As Object, Optional ByVal Handler As String = "OnClick", Optional ByVal Args As EventArgs = Nothing)
         Target.GetType().GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {If(Args, EventArgs.Empty)})
     End Sub
 
