@@ -76,6 +76,14 @@ Public Class AgwpePort
         Stream = Nothing
     End Sub
 
+    ''' <summary>
+    ''' Disposing the component (with the form that holds it) closes the link.
+    ''' </summary>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then Close()
+        MyBase.Dispose(disposing)
+    End Sub
+
     Public Sub RegisterCallSign(ByVal CallSign As String)
         SendFrame(0, "X"c, CallSign, "", Nothing)
     End Sub

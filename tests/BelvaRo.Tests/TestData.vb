@@ -41,6 +41,8 @@ Public Module TestData
         Boaters.BbsNode = Nothing : Boaters.BbsNodeDisCmd = Nothing : Boaters.BbsNodePrompt = Nothing
         Boaters.WinNode = Nothing : Boaters.GateNode = Nothing
         Boaters.JbFileName = 0
+        Boaters.Mode = Nothing : Boaters.AgwResponce = Nothing : Boaters.AgwConPath = Nothing
+        Boaters.AgwConnectedFlag = False : Boaters.AgwConnectInProgress = False
     End Sub
 
     ''' <summary>
