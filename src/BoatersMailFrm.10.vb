@@ -513,10 +513,10 @@ Partial Public Class BoatersMailFrm
                         ' MOVE REMAINING BMF OUTBOX FILES TO SEND AGAIN ON NEXT CONNECT
                         Dim MoveRemainingOutBoxFiles As String
                         ' Each outbox file gets the .bmf extension again: the full path is cut at
-                        ' its first "." and ".bmf" is added. The next send looks for *.BMF, so it
+                        ' its last "." and ".bmf" is added. The next send looks for *.bmf, so it
                         ' picks these files up.
                         For Each MoveRemainingOutBoxFiles In Directory.GetFiles(Boaters.DataDirPath & "\outbox\")
-                            Rename(MoveRemainingOutBoxFiles, (Mid(MoveRemainingOutBoxFiles, 1, InStr(MoveRemainingOutBoxFiles, ".") - 1)) & ".bmf")
+                            Rename(MoveRemainingOutBoxFiles, (Mid(MoveRemainingOutBoxFiles, 1, InStrRev(MoveRemainingOutBoxFiles, ".") - 1)) & ".bmf")
 
                         Next
 
@@ -833,10 +833,10 @@ Partial Public Class BoatersMailFrm
                                             Boaters.BbsRMStr <> Boaters.GLReadMsgTxt Then
 
                                     ' Dir returns the name of the first matching outbox file, or
-                                    ' "" when there is none. Windows matching ignores case, so
-                                    ' .bmf files count too. sgn2 keeps that name for the send
-                                    ' steps.
-                                    sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.BMF")
+                                    ' "" when there is none. The pattern has the case the files are
+                                    ' written in, since Mono matches case. sgn2 keeps that name for
+                                    ' the send steps.
+                                    sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
                                     If sgn2 = "" Then
 
                                         If TermTxt.InvokeRequired Then
@@ -1145,7 +1145,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                 And Boaters.BbsKMStr = Boaters.GLRemMyMsgTxt Then
                                     ' With an empty outbox the session ends here. Otherwise the
                                     ' buffer and mode are cleared and sending starts.
-                                    sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.BMF")
+                                    sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
                                     If sgn2 = "" Then
 
                                         If InStr(ShoreCallSign, "/") <> Nothing Then
@@ -1261,7 +1261,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                     If InStr(Boaters.AgwResponce, GLSetBBS) <> Nothing _
                                          And InStr(Boaters.AgwResponce, "No messages pending...") <> Nothing Then
 
-                                        sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.BMF")
+                                        sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
 
                                         If sgn2 = "" Then
 
@@ -1563,7 +1563,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                                         ' all messages are downloaded: send the outbox or disconnect
                                         MailStep = 3
-                                        sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.BMF")
+                                        sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
                                         If sgn2 = "" Then
 
 
@@ -1623,12 +1623,12 @@ Redo1b:                             ' LOOP while the data holds another end of m
                         ' GLSetBBS equals GLBbsIdTxt only when the BBS branch set it. Otherwise
                         ' the fixed Winlink texts and the ">" prompt are used.
                         If GLSetBBS = Boaters.GLBbsIdTxt Then
-                            GLSendSubTxt = Boaters.GLSendSubTxt
-                            GLEnterBodyTxt = Boaters.GLEnterBodyTxt
+                            LoginStr = Boaters.GLSendSubTxt
+                            BodyStr = Boaters.GLEnterBodyTxt
                             Drompt = Boaters.GLBbsPromptTxt
                         Else
-                            GLSendSubTxt = "Enter subject line for new message:"
-                            GLEnterBodyTxt = "Enter the message body ending with /EX on a separate line:"
+                            LoginStr = "Enter subject line for new message:"
+                            BodyStr = "Enter the message body ending with /EX on a separate line:"
                             Drompt = ">"
                         End If
 
@@ -1645,13 +1645,13 @@ Redo1b:                             ' LOOP while the data holds another end of m
                         Else
 
                             ' send the subject line
-                            If InStr(Boaters.AgwResponce, GLSendSubTxt) <> Nothing And MailStep = 0 Then
+                            If InStr(Boaters.AgwResponce, LoginStr) <> Nothing And MailStep = 0 Then
 
 
                                 ' Every send step calls Dir again and expects the same first file,
                                 ' so the file whose subject went out is the one whose body follows
                                 ' and which is then moved to sent.
-                                sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.BMF")
+                                sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
 
                                 FileNum = FreeFile()
 
@@ -1695,10 +1695,10 @@ Redo1b:                             ' LOOP while the data holds another end of m
                             End If
 
                             ' send the message body
-                            If InStr(Boaters.AgwResponce, GLEnterBodyTxt) <> Nothing And MailStep = 1 Then
+                            If InStr(Boaters.AgwResponce, BodyStr) <> Nothing And MailStep = 1 Then
 
 
-                                sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.BMF")
+                                sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
 
                                 FileNum = FreeFile()
 

@@ -66,12 +66,12 @@ Partial Public Class BoatersMailFrm
             SCScom1.Write(commandstr)
             ResponceTxt.Text = ""
 
-            ' Each outbox path is cut at its first "." and given ".bmf", so the whole queue
-            ' matches the *.BMF lookups used for sending. For example, outbox\7.tmp becomes
+            ' Each outbox path is cut at its last "." and given ".bmf", so the whole queue
+            ' matches the *.bmf lookups used for sending. For example, outbox\7.tmp becomes
             ' outbox\7.bmf.
             ListOfMailStrs = Directory.GetFiles(DataDirPath & "\outbox\")
             For Each ListOfMailStr In ListOfMailStrs
-                Rename(ListOfMailStr, Mid(ListOfMailStr, 1, InStr(ListOfMailStr, ".") - 1) & ".bmf")
+                Rename(ListOfMailStr, Mid(ListOfMailStr, 1, InStrRev(ListOfMailStr, ".") - 1) & ".bmf")
             Next
 
         End If
@@ -359,7 +359,7 @@ Partial Public Class BoatersMailFrm
 
                     'List command response has a prompt and there is no MsgTxt. Begin reading messages in BBS
                     If InStr(ResponceTxt.Text, GLBbsPromptTxt) And InStr(ResponceTxt.Text, GLMsgNumTxt) = 0 And BbsRMStr <> GLReadMsgTxt Then
-                        MsgBaseName = Dir(DataDirPath & "\outbox\*.BMF", FileAttribute.Normal)
+                        MsgBaseName = Dir(DataDirPath & "\outbox\*.bmf", FileAttribute.Normal)
                         If MsgBaseName = "" Then
                             If TermTxt.InvokeRequired Then
                                 Dim d As New UpDateTermTxtMsg(AddressOf UpDateTermTxtMsgHand)
@@ -548,7 +548,7 @@ Partial Public Class BoatersMailFrm
                     ' After the kill reply, an empty outbox ends the session and calls SortEmail.
                     ' Otherwise sending begins with FilesSent at 0.
                     If InStr(ResponceTxt.Text, GLBbsPromptTxt) And BbsKMStr = GLRemMyMsgTxt Then
-                        MsgBaseName = Dir(DataDirPath & "\outbox\*.BMF", FileAttribute.Normal)
+                        MsgBaseName = Dir(DataDirPath & "\outbox\*.bmf", FileAttribute.Normal)
 
                         If MsgBaseName = "" Then
                             If InStr(ShoreCallSign, "/") Then
@@ -629,7 +629,7 @@ Partial Public Class BoatersMailFrm
                     If rname <> Nothing Then
                         ' This match is on the exact text, including case and the three dots.
                         If InStr(ResponceTxt.Text, rname) <> 0 And InStr(ResponceTxt.Text, "No pending messages found...") <> 0 Then
-                            MsgBaseName = Dir(DataDirPath & "\outbox\*.BMF", FileAttribute.Normal)
+                            MsgBaseName = Dir(DataDirPath & "\outbox\*.bmf", FileAttribute.Normal)
                             If MsgBaseName = "" Then
                                 If TermTxt.InvokeRequired Then
                                     Dim d As New UpDateTermTxtMsg(AddressOf UpDateTermTxtMsgHand)
@@ -835,7 +835,7 @@ Partial Public Class BoatersMailFrm
                             ' FilesSent moves to 3 at once, so later events during the same reply
                             ' do not repeat this step.
                             FilesSent = 3
-                            MsgBaseName = Dir(DataDirPath & "\outbox\*.BMF", FileAttribute.Normal)
+                            MsgBaseName = Dir(DataDirPath & "\outbox\*.bmf", FileAttribute.Normal)
                             If MsgBaseName = "" Then
                                 If InStr(ShoreCallSign, "/") Then
                                     Mode = "DisConNode"
@@ -906,9 +906,9 @@ Partial Public Class BoatersMailFrm
                 'Make sure BBS is ready to receive Subject line for message.
                 If InStr(ResponceTxt.Text, LoginStr) And FilesSent = 0 Then
 
-                    ' The first *.BMF file found in the outbox is the one sent. The body step
+                    ' The first *.bmf file found in the outbox is the one sent. The body step
                     ' looks it up again and relies on the outbox not changing in between.
-                    MsgBaseName = Dir(DataDirPath & "\outbox\*.BMF", FileAttribute.Normal)
+                    MsgBaseName = Dir(DataDirPath & "\outbox\*.bmf", FileAttribute.Normal)
 
                     JbFileName2 = FreeFile()
                     FileOpen(JbFileName2, DataDirPath & "\outbox\" & MsgBaseName, VB.OpenMode.Input)
@@ -939,7 +939,7 @@ Partial Public Class BoatersMailFrm
 
                 'Make sure BBS is ready to receive Message Body of message.
                 If InStr(ResponceTxt.Text, BodyStr) And FilesSent = 1 Then
-                    MsgBaseName = Dir(DataDirPath & "\outbox\*.BMF", FileAttribute.Normal)
+                    MsgBaseName = Dir(DataDirPath & "\outbox\*.bmf", FileAttribute.Normal)
 
                     JbFileName2 = FreeFile()
                     FileOpen(JbFileName2, DataDirPath & "\outbox\" & MsgBaseName, VB.OpenMode.Input)

@@ -123,7 +123,7 @@ Partial Public Class BoatersMailFrm
                 FileOpen(OutBxFil, OutBoxFileNames, OpenMode.Input)
                 OutBxFilName = LineInput(OutBxFil)
                 FileClose(OutBxFil)
-                ' Messages not meant for the chosen destination get a .txt extension. Dir(*.BMF)
+                ' Messages not meant for the chosen destination get a .txt extension. Dir(*.bmf)
                 ' in the send branch then skips them: the BBS skips SMTP and GATEWAY, Winlink
                 ' skips SP, SB and GATEWAY, and the gateway skips SP, SB and SMTP.
                 Select Case v
@@ -438,7 +438,7 @@ Partial Public Class BoatersMailFrm
 
             ' Dir returns only the first matching .BMF file. Each call handles one message, and
             ' files renamed to .txt are never picked up. An empty result means the queue is done.
-            Item = Dir(Boaters.DataDirPath & "\outbox\*.BMF") 'Find next mail message to send
+            Item = Dir(Boaters.DataDirPath & "\outbox\*.bmf") 'Find next mail message to send
             If Item = "" Then
                 '                  No More Mail To Send No More Mail To Send No More Mail To Send
                 Boaters.Mode = Nothing

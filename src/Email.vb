@@ -127,7 +127,9 @@ Module Email
         For N = 0 To BoatersMailFrm.MailHoldTxt.Lines.Length - 2
             If Len(BoatersMailFrm.MailHoldTxt.Lines(N)) = 0 Then Exit For
         Next N
-        For s = N + 1 To BoatersMailFrm.MailHoldTxt.Lines.Length - 2
+        ' The body runs to the last line: a file that ends with a line break gives a last empty
+        ' line on Windows, but none under Mono, where stopping one short loses the last text line.
+        For s = N + 1 To BoatersMailFrm.MailHoldTxt.Lines.Length - 1
             ' Appends rather than replaces, so the box should be empty before the call.
             CtrlReadMailTxt.Text = CtrlReadMailTxt.Text & BoatersMailFrm.MailHoldTxt.Lines(s) & vbCrLf
         Next s
