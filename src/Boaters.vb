@@ -498,7 +498,6 @@ Module Boaters
         Return MyDate
     End Function
     Public Sub SCSport()
-        Dim ResponceText As String
         Dim Terminator As String = Chr(27)
         Dim ComLine As String
         Dim ex As Exception
@@ -548,9 +547,9 @@ Module Boaters
                 End If
                 Exit Sub
             End Try
-            ' Anything the TNC buffered before this point is read and discarded, so later reads
-            ' start with replies to commands sent from here.
-            ResponceText = BoatersMailFrm.SCScom1.ReadExisting
+            ' Anything the TNC buffered before this point is discarded, so later reads start with
+            ' replies to commands sent from here. (ReadExisting is not used to drain it: under Mono
+            ' it waits forever when nothing has arrived.)
             BoatersMailFrm.SCScom1.DiscardInBuffer()
             BoatersMailFrm.ResponceTxt.Text = ""
             'Send Xflow (mostly) to the TNC 
@@ -568,7 +567,6 @@ Module Boaters
             BoatersMailFrm.TncMenu.Checked = True
         Else
             ' The port is drained before closing, so no leftover bytes remain for the next open.
-            ResponceText = BoatersMailFrm.SCScom1.ReadExisting
             BoatersMailFrm.SCScom1.DiscardInBuffer()
             BoatersMailFrm.SCScom1.Close()
             BoatersMailFrm.TncMenu.Checked = False
