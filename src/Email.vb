@@ -184,6 +184,9 @@ Module Email
 
         BoatersMailFrm.MailHoldTxt.Text = ""
         BoatersMailFrm.MailHoldTxt.LoadFile(JbFileName & EFileName, RichTextBoxStreamType.PlainText)
+        ' The copy is not needed once loaded; left in temp, a radio receive would move it into
+        ' the inbox with the mail it receives there.
+        Kill(JbFileName & EFileName)
         If BoatersMailFrm.MailHoldTxt.Lines.Length = 0 Then
             ' Every raw fallback closes all open files and restores the cursor before RawSub
             ' shows the original file.
