@@ -29,15 +29,22 @@ Public Class AgwTests
         Return Main
     End Function
 
-    <Fact>
-    Public Sub ConnectTypeAndDisconnectOnTheTerminal()
-        Dim Main = OpenAgw()
+    ''' <summary>
+    ''' AGW Commands > Connect to the echo station, as the user types its call.
+    ''' </summary>
+    Private Shared Sub ConnectToEcho(ByVal Main As BoatersMailFrm)
         WhenOpen("AgwConDisFrm", Sub(Form)
                                      DirectCast(Form, AgwConDisFrm).DirectComboTxt.Text = "n0ech"
                                      DirectCast(Form, AgwConDisFrm).OK_Button.PerformClick()
                                  End Sub)
         Main.ConnectMenu.PerformClick()
         Assert.True(WaitFor(Function() Boaters.AgwConnectedFlag))
+    End Sub
+
+    <Fact>
+    Public Sub ConnectTypeAndDisconnectOnTheTerminal()
+        Dim Main = OpenAgw()
+        ConnectToEcho(Main)
         Assert.Equal("N0ECH", Boaters.AgwConPath)
         Main.SendTxt.Text = "hello there"
         Click(Main.SendTxt, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
@@ -98,12 +105,7 @@ Public Class AgwTests
     Public Sub TextFilesAreSentAndReceived()
         Dim Main = OpenAgw()
         PutMail("outbox", 3, "n0call@w0bbs", "Log", "Position 41N 70W.")
-        WhenOpen("AgwConDisFrm", Sub(Form)
-                                     DirectCast(Form, AgwConDisFrm).DirectComboTxt.Text = "n0ech"
-                                     DirectCast(Form, AgwConDisFrm).OK_Button.PerformClick()
-                                 End Sub)
-        Main.ConnectMenu.PerformClick()
-        Assert.True(WaitFor(Function() Boaters.AgwConnectedFlag))
+        ConnectToEcho(Main)
         WhenOpen("OutBoxListFrm", Sub(Form)
                                       Dim Files = DirectCast(Form, OutBoxListFrm)
                                       Files.FileLst.SelectedIndex = 0

@@ -105,6 +105,18 @@ Public Class SessionTests
         Return Shown
     End Function
 
+    ''' <summary>
+    ''' Each mail in sent (but the one left out) reached the station whole, stored for the call of
+    ''' its address: every line of the outbox file but the transport tag.
+    ''' </summary>
+    Private Sub AssertSentReached(ByVal Station As String, ByVal Calls() As String, Optional ByVal LeftOut As String = Nothing)
+        Dim Sent = Directory.GetFiles(DataFile("sent")).Where(Function(F) Path.GetFileName(F) <> LeftOut).OrderBy(Function(F) Val(Path.GetFileName(F))).ToList()
+        Assert.Equal(Calls.Length, Sent.Count)
+        For I = 0 To Calls.Length - 1
+            Assert.Equal(File.ReadAllLines(Sent(I)).Skip(1), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox(Station, Calls(I)))(0)))
+        Next
+    End Sub
+
     <Fact>
     Public Sub BbsDirectReceivesAndSends()
         Waiting("bbs", FuelMail, ChartMail("N0CALL@w0bbs"))
@@ -120,9 +132,7 @@ Public Class SessionTests
         Assert.Equal(Chart, File.ReadAllBytes(DataFile("temp", "chart.bin")))
         Assert.Empty(Directory.GetFiles(Engine.Mailbox("bbs", "N0CALL")))
         Assert.Empty(Directory.GetFiles(DataFile("outbox")))
-        Dim Sent = Directory.GetFiles(DataFile("sent")).Select(Function(F) File.ReadAllLines(F).Skip(1)).ToList()
-        Assert.Equal(Sent(0), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox("bbs", "ALICE"))(0)))
-        Assert.Equal(Sent(1), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox("bbs", "BOB"))(0)))
+        AssertSentReached("bbs", {"ALICE", "BOB"})
     End Sub
 
     <Fact>
@@ -132,7 +142,7 @@ Public Class SessionTests
         Outbox("SendPerCk", "alice@w0bbs", "Arrival", "Arriving Friday.")
         Session(Main, "BBSCmd")
         Assert.Equal("ka6abc@w0bbs|See the chart.|chart.bin", Inbox(Main)("Chart"))
-        Assert.Equal(File.ReadAllLines(Directory.GetFiles(DataFile("sent"))(0)).Skip(1), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox("bbs", "ALICE"))(0)))
+        AssertSentReached("bbs", {"ALICE"})
         Dim Log = Main.TermTxt.Text
         Assert.True(Log.IndexOf("N0NOD} Connected to N0ND2") < Log.IndexOf("N0ND2} Connected to N0BBS"))
         Assert.True(Log.IndexOf("N0ND2} Returned to node N0ND2") < Log.IndexOf("N0NOD} Returned to node N0NOD"))
@@ -170,9 +180,7 @@ Public Class SessionTests
         Assert.Equal("alice@example.com|Gale warning tonight." & vbCrLf & vbCrLf & "Stay in port.|", Shown("Weather"))
         Assert.StartsWith("ka6abc@w0bbs|--XYZ", Shown("Chart"))
         Assert.Equal("SMTP: ", File.ReadAllLines(Directory.GetFiles(DataFile("inbox"))(0))(0))
-        Dim Sent = Directory.GetFiles(DataFile("sent")).Select(Function(F) File.ReadAllLines(F).Skip(1)).ToList()
-        Assert.Equal(Sent(0), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox("winlink", "ALICE"))(0)))
-        Assert.Equal(Sent(1), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox("winlink", "BOB"))(0)))
+        AssertSentReached("winlink", {"ALICE", "BOB"})
         Assert.Empty(Directory.GetFiles(Engine.Mailbox("winlink", "N0CALL")))
     End Sub
 
@@ -194,8 +202,6 @@ Public Class SessionTests
         Assert.Equal("KA6ABC|Need diesel at the dock." & vbCrLf & "Call me on 145.55.|", Shown("Fuel"))
         Assert.Equal("ka6abc@w0bbs|See the chart.|chart.bin", Shown("Chart"))
         Assert.Equal(Chart, File.ReadAllBytes(DataFile("temp", "chart.bin")))
-        Dim Sent = Directory.GetFiles(DataFile("sent")).Where(Function(F) Path.GetFileName(F) <> "5.bmf").Select(Function(F) File.ReadAllLines(F).Skip(1)).ToList()
-        Assert.Equal(Sent(0), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox("gateway", "ALICE"))(0)))
-        Assert.Equal(Sent(1), File.ReadAllLines(Directory.GetFiles(Engine.Mailbox("gateway", "BOB"))(0)))
+        AssertSentReached("gateway", {"ALICE", "BOB"}, "5.bmf")
     End Sub
 End Class
