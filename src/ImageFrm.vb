@@ -43,7 +43,6 @@ Public Class ImageFrm
         filPointer = My.Computer.FileSystem.GetFileInfo(Text)
         ' From here on Save copies the temp file rather than the original. The path is joined by
         ' Path.Combine: GDI+ saves it below, and under Mono it does not map "\".
-
         Text = Path.Combine(DataDirPath, "temp", filPointer.Name)
 
         ' The match ignores case; .JPEG, .TIFF and .PNG fall through to the message.
