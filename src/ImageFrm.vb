@@ -25,8 +25,9 @@ Public Class ImageFrm
         ' space Str adds.
         FileSizeLbl.Text = "File Size " & Trim(Str(filPointer.Length / 1024)) & "K"
         Dim FoundImage As Image
-        ' FromFile keeps the file open until the image is disposed.
-        FoundImage = Image.FromFile(Text)
+        ' FromFile keeps the file open until the image is disposed. The box shows a copy of it, as
+        ' Mono's PictureBox draws nothing for the image as loaded.
+        FoundImage = New Bitmap(Image.FromFile(Text))
         PicBox1.Image = FoundImage
     End Sub
 

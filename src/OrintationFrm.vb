@@ -20,10 +20,11 @@ Public Class OrintationFrm
         DocumentFrm.PrintDocument1.DefaultPageSettings.Margins.Left = 0
         DocumentFrm.PrintDocument1.DefaultPageSettings.Margins.Bottom = 0
         DocumentFrm.PrintDocument1.DefaultPageSettings.Margins.Right = 0
-        ' Set after Landscape so the printable area follows the chosen orientation. The area is in
-        ' hundredths of an inch and is used directly as pixels.
-        DocumentFrm.Panel1.Width = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.PrintableArea.Width)
-        DocumentFrm.Panel1.Height = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.PrintableArea.Height)
+        ' Set after Landscape and the margins, so the bounds follow the chosen orientation; with no
+        ' margins they are the printable part of the page. They are in hundredths of an inch and are
+        ' used directly as pixels.
+        DocumentFrm.Panel1.Width = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Width)
+        DocumentFrm.Panel1.Height = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Height)
 
 
 

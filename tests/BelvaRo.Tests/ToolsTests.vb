@@ -170,6 +170,7 @@ Public Class ToolsTests
     <Fact>
     Public Sub FormDocumentIsBuiltSavedAndOpenedAgain()
         Dim Main = Start()
+        Dim OnPage As Boolean
         WhenOpen("OrintationFrm", Sub(Form)
                                       Dim Orientation = DirectCast(Form, OrintationFrm)
                                       Click(Orientation.LandScapeChk)
@@ -187,6 +188,7 @@ Public Class ToolsTests
                                                                   Tools.TextBoxY.Value = 40
                                                                   Tools.TextBoxWidth.Value = 150
                                                                   Tools.TextBoxHeight.Value = 60
+                                                                  OnPage = Document.Panel1.Width > Document.Panel1.Height AndAlso Boxes.All(Function(B) Document.Panel1.ClientRectangle.Contains(B.Bounds))
                                                                   Click(Boxes(2))
                                                                   Tools.RemoveTextBoxCmd.PerformClick()
                                                                   AnswerFileDialog(DataFile("log", "crew.FRM"))
@@ -196,6 +198,7 @@ Public Class ToolsTests
                                       Orientation.OK_Button.PerformClick()
                                   End Sub)
         Main.NewFormMenu.PerformClick()
+        Assert.True(OnPage)
         Dim Saved = File.ReadAllText(DataFile("log", "crew.FRM"))
         Assert.Equal({"Landscape", "0", "0", "100", "20", "Name:", "Lee", "End-Of-Text", "200", "40", "150", "60", "Blank"}, Saved.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(L) L.Trim()))
         Dim Opened As String = Nothing
@@ -216,13 +219,20 @@ Public Class ToolsTests
     <Fact>
     Public Sub ImageIsShownHalvedAndSaved()
         Dim Main = Start()
-        Using Picture As New Bitmap(40, 30)
+        Using Picture As New Bitmap(40, 30, Imaging.PixelFormat.Format24bppRgb)
+            Graphics.FromImage(Picture).Clear(Color.Red)
             Picture.Save(DataFile("log", "boat.bmp"), Imaging.ImageFormat.Bmp)
         End Using
         Dim Sizes As New List(Of String)
         WhenOpen("ImageFrm", Sub(Form)
                                  Dim Viewer = DirectCast(Form, ImageFrm)
                                  Sizes.Add(Viewer.FileSizeLbl.Text)
+                                 Dim Shown As New Bitmap(1, 1)
+                                 WaitFor(Function()
+                                             Graphics.FromImage(Shown).CopyFromScreen(Viewer.PicBox1.PointToScreen(New Point(20, 15)), Point.Empty, Shown.Size)
+                                             Return Shown.GetPixel(0, 0).Name = "ffff0000"
+                                         End Function, 3)
+                                 Sizes.Add(Shown.GetPixel(0, 0).Name)
                                  Viewer.HalfCmd.PerformClick()
                                  Sizes.Add(Viewer.PicBox1.Image.Size.ToString())
                                  AnswerFileDialog(DataFile("log", "small.bmp"))
@@ -231,7 +241,7 @@ Public Class ToolsTests
                              End Sub)
         AnswerFileDialog(DataFile("log", "boat.bmp"))
         Main.ImageMenu.PerformClick()
-        Assert.Equal({"File Size " & Trim(Str(New FileInfo(DataFile("log", "boat.bmp")).Length / 1024)) & "K", "{Width=20, Height=15}"}, Sizes)
+        Assert.Equal({"File Size " & Trim(Str(New FileInfo(DataFile("log", "boat.bmp")).Length / 1024)) & "K", "ffff0000", "{Width=20, Height=15}"}, Sizes)
         Using Saved = Image.FromFile(DataFile("log", "small.bmp"))
             Assert.Equal(New Size(20, 15), Saved.Size)
         End Using
