@@ -680,7 +680,8 @@ Module Boaters
             For FileNum = 0 To CreateMailFrm.AttachLst.Items.Count - 1        'Add Attachment bit
                 PrintLine(FileNumber) 'Add attachment bit
                 PrintLine(FileNumber, "--Boundary_(ID_aRq88px3R7tcunWkBloUcg)")
-                attach = CreateMailFrm.AttachLst.Items.Item(FileNum)
+                ' A "/" (as file dialogs give it under Mono) counts as "\".
+                attach = Replace(CreateMailFrm.AttachLst.Items.Item(FileNum), "/", "\")
                 ' Leading path parts are stripped one at a time, e.g. "C:\docs\chart.png" becomes
                 ' "chart.png". Only the bare name goes into the MIME headers.
                 While InStr(attach, "\") <> 0
@@ -855,7 +856,7 @@ Module Boaters
             For FileNum = 0 To EdFwdRepFrm.AttachLst.Items.Count - 1        'Add Attachment bit
                 PrintLine(FileNumber) 'Add attachment bit
                 PrintLine(FileNumber, "--Boundary_(ID_aRq88px3R7tcunWkBloUcg)")
-                attach = EdFwdRepFrm.AttachLst.Items.Item(FileNum)
+                attach = Replace(EdFwdRepFrm.AttachLst.Items.Item(FileNum), "/", "\")
                 While InStr(attach, "\") <> 0
                     If InStr(attach, "\") = 1 Then
                         attach = Mid(attach, 2)

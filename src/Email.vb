@@ -223,8 +223,8 @@ Module Email
         ' array.
         Linearray = BoatersMailFrm.MailHoldTxt.Lines
         BoatersMailFrm.MailHoldTxt.Text = ""
-        ' For a reply, SendWhat takes the first line of the mail file.
-        If EdFwdRepFrm.Text = "BelvaRo Reply Mail" Then SendWhat = Linearray(0)
+        ' For a reply or an edit, SendWhat takes the first line of the mail file.
+        If EdFwdRepFrm.Text = "BelvaRo Reply Mail" Or EdFwdRepFrm.Text = "BelvaRo Edit Out Going E-Mail" Then SendWhat = Linearray(0)
         ' Only Date, From, Subject, To and Cc lines are copied to Email.txt. They are matched
         ' case-insensitively at line start, and only up to the first blank line.
         For A = 0 To Linearray.GetUpperBound(0)

@@ -76,6 +76,7 @@ Public Class MailTests
         Read.Show()
         Assert.Equal({"alice@w0bbs, bob@w1bbs", "carol@w2bbs", "Chart", "Here is the chart."}, {Read.FromTxt.Text, Read.CcTxt.Text, Read.SubjectTxt.Text, Read.ReadMailTxt.Text.Trim()})
         Assert.Equal(File.ReadAllBytes(Attachment), File.ReadAllBytes(DataFile("temp", "chart.bin")))
+        Assert.Contains(" name=""chart.bin""; type=Unknown" & vbCrLf & "Content-transfer-encoding: BASE64" & vbCrLf & "Content-disposition: attachment; filename=""chart.bin""", File.ReadAllText(DataFile("outbox", "8.bmf")))
     End Sub
 
     <Fact>
@@ -120,6 +121,8 @@ Public Class MailTests
     Public Sub EditRewritesTheSelectedOutboxMail()
         Dim Main = Start()
         PutMail("outbox", 3, "n0call@w0bbs", "Draft", "First words.")
+        ' As a WinLink mail created before leaves it.
+        Boaters.SendWhat = "SMTP: "
         Click(Main.OutBoxDirRad)
         Pick(Main, 0)
         WhenOpen("EdFwdRepFrm", Sub(Form)
@@ -129,6 +132,7 @@ Public Class MailTests
                                 End Sub)
         Main.EditOutMailMenu_Click(Nothing, Nothing)
         Assert.Equal({"3"}, Directory.GetFiles(DataFile("outbox")).Select(Function(F) Path.GetFileNameWithoutExtension(F)))
+        Assert.StartsWith("SP " & vbCrLf & "BelvaRo" & vbCrLf, File.ReadAllText(DataFile("outbox", "3.bmf")))
         Assert.Contains("Better words.", File.ReadAllText(DataFile("outbox", "3.bmf")))
     End Sub
 
