@@ -26,9 +26,12 @@ Partial Public Class BoatersMailFrm
                 'DataBytes(0) = 1 means the registration succeeded
 
                 If e.DataBytes(0) = 0 Then 'call sign is already used by another application
-                    MsgBox(MyCall & " call sign already in use by AGW. Closing AGW port.", MsgBoxStyle.Information)
+                    ' Shown and closed on the main window's thread, whose form and port AGW() uses.
+                    Invoke(New MethodInvoker(Sub()
+                                                 MsgBox(MyCall & " call sign already in use by AGW. Closing AGW port.", MsgBoxStyle.Information)
 
-                    AGW()
+                                                 AGW()
+                                             End Sub))
                 End If
 
             Case "U", "I"
@@ -514,9 +517,9 @@ Partial Public Class BoatersMailFrm
                         Dim MoveRemainingOutBoxFiles As String
                         ' Each outbox file gets the .bmf extension again: the full path is cut at
                         ' its last "." and ".bmf" is added. The next send looks for *.bmf, so it
-                        ' picks these files up.
+                        ' picks these files up. A file already named .bmf is left as it is.
                         For Each MoveRemainingOutBoxFiles In Directory.GetFiles(Boaters.DataDirPath & "\outbox\")
-                            Rename(MoveRemainingOutBoxFiles, (Mid(MoveRemainingOutBoxFiles, 1, InStrRev(MoveRemainingOutBoxFiles, ".") - 1)) & ".bmf")
+                            If Not MoveRemainingOutBoxFiles.EndsWith(".bmf") Then Rename(MoveRemainingOutBoxFiles, (Mid(MoveRemainingOutBoxFiles, 1, InStrRev(MoveRemainingOutBoxFiles, ".") - 1)) & ".bmf")
 
                         Next
 

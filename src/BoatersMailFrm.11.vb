@@ -131,9 +131,10 @@ Private Sub AgwBeaconTimer_Tick(ByVal sender As System.Object, ByVal e As System
     AgwBeaconTimer.Enabled = False
     Dim bText() As Byte
     ' x counts ticks, so with AGWBeaconTime 5 a beacon goes out on ticks 5, 10 and 15. The count
-    ' advances even while the port is closed.
+    ' advances even while the port is closed. A beacon time lowered below the count sends at the
+    ' next tick.
     x += 1
-    If x = AGWBeaconTime Then
+    If x >= AGWBeaconTime Then
         x = 0
         ' ASCII encoding turns any non-ASCII character in the beacon into "?".
         bText = System.Text.Encoding.ASCII.GetBytes(MyAgwBeacon & " <BelvaRo>")

@@ -68,10 +68,10 @@ Partial Public Class BoatersMailFrm
 
             ' Each outbox path is cut at its last "." and given ".bmf", so the whole queue
             ' matches the *.bmf lookups used for sending. For example, outbox\7.tmp becomes
-            ' outbox\7.bmf.
+            ' outbox\7.bmf. A file already named .bmf is left as it is.
             ListOfMailStrs = Directory.GetFiles(DataDirPath & "\outbox\")
             For Each ListOfMailStr In ListOfMailStrs
-                Rename(ListOfMailStr, Mid(ListOfMailStr, 1, InStrRev(ListOfMailStr, ".") - 1) & ".bmf")
+                If Not ListOfMailStr.EndsWith(".bmf") Then Rename(ListOfMailStr, Mid(ListOfMailStr, 1, InStrRev(ListOfMailStr, ".") - 1) & ".bmf")
             Next
 
         End If

@@ -76,10 +76,48 @@ Public Class AgwTests
         Dim Main = OpenAgw()
         Main.MheardMenu.PerformClick()
         Assert.True(WaitFor(Function() Main.TermTxt.Text.Contains("N0BBS ")))
-        Boaters.AGWBeaconTime = 1
+        Boaters.AGWBeaconTime = 2
         Boaters.MyAgwBeacon = "N0CALL mail box"
         Click(Main.AgwBeaconTimer, "OnTick")
+        ' Lowered after the first tick, as AGW Setup's OK does while the port is open.
+        Boaters.AGWBeaconTime = 1
+        Click(Main.AgwBeaconTimer, "OnTick")
         Assert.True(WaitFor(Function() Main.MonitorTxt.Text.Contains("Fm N0CALL To CQ") AndAlso Main.MonitorTxt.Text.Contains("N0CALL mail box <BelvaRo>")))
+    End Sub
+
+    <Fact>
+    Public Sub CallInUseLeavesThePortClosedUntilItIsFree()
+        ResetData()
+        WriteSettings("DIRECT")
+        Dim Main = StartMain()
+        Boaters.MyAgwIpAdd = "127.0.0.1"
+        Boaters.MyAgwIpPort = CStr(Engine.Port)
+        Dim Said As List(Of String)
+        Using Other As New TcpClient("127.0.0.1", Engine.Port), Wire = Other.GetStream()
+            WriteFrame(Wire, "X"c, "N0CALL", "")
+            ReadFrame(Wire)
+            Said = AnswerMsgBox()
+            Main.AgwMenu.PerformClick()
+            Assert.True(WaitFor(Function() Said.Count = 2 AndAlso Not Main.AgwpePort1.IsOpen))
+            Assert.False(Main.AgwMenu.Checked)
+        End Using
+        Assert.Equal("N0CALL call sign already in use by AGW. Closing AGW port.", Said(1))
+        Main.AgwMenu.PerformClick()
+        Assert.True(WaitFor(Function() Main.AgwMenu.Checked))
+    End Sub
+
+    <Fact>
+    Public Sub DisconnectWithMailWaitingKeepsTheLinkWorking()
+        Dim Main = OpenAgw()
+        PutMail("outbox", 3, "n0call@w0bbs", "Log", "Position 41N 70W.")
+        WriteLines(DataFile("outbox", "4.txt"), "SP ", "BelvaRo")
+        ConnectToEcho(Main)
+        Main.DisconnectMenu.PerformClick()
+        Assert.True(WaitFor(Function() Directory.GetFiles(DataFile("outbox"), "*.bmf").Length = 2))
+        ConnectToEcho(Main)
+        Main.SendTxt.Text = "still here"
+        Click(Main.SendTxt, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.True(WaitFor(Function() Main.TermTxt.Text.Contains("N0ECH} still here")))
     End Sub
 
     <Fact>
