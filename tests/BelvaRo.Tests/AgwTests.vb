@@ -15,15 +15,22 @@ Public Class AgwTests
     End Sub
 
     ''' <summary>
-    ''' Starts the program with its AGW settings pointing at the stand-in, and opens the AGW port
-    ''' from the Ports menu.
+    ''' Starts the program with its AGW settings pointing at the stand-in.
     ''' </summary>
-    Private Function OpenAgw() As BoatersMailFrm
+    Private Function StartForAgw() As BoatersMailFrm
         ResetData()
         WriteSettings("DIRECT")
         Dim Main = StartMain()
         Boaters.MyAgwIpAdd = "127.0.0.1"
         Boaters.MyAgwIpPort = CStr(Engine.Port)
+        Return Main
+    End Function
+
+    ''' <summary>
+    ''' As StartForAgw, then opens the AGW port from the Ports menu.
+    ''' </summary>
+    Private Function OpenAgw() As BoatersMailFrm
+        Dim Main = StartForAgw()
         Main.AgwMenu.PerformClick()
         Assert.True(WaitFor(Function() Main.AgwMenu.Checked))
         Return Main
@@ -87,11 +94,7 @@ Public Class AgwTests
 
     <Fact>
     Public Sub CallInUseLeavesThePortClosedUntilItIsFree()
-        ResetData()
-        WriteSettings("DIRECT")
-        Dim Main = StartMain()
-        Boaters.MyAgwIpAdd = "127.0.0.1"
-        Boaters.MyAgwIpPort = CStr(Engine.Port)
+        Dim Main = StartForAgw()
         Dim Said As List(Of String)
         Using Other As New TcpClient("127.0.0.1", Engine.Port), Wire = Other.GetStream()
             WriteFrame(Wire, "X"c, "N0CALL", "")
