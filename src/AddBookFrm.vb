@@ -128,7 +128,8 @@ Public Class AddBookFrm
 		
 		Do While Not EOF(fh)
 			LineRead = LineInput(fh)
-            PrintLine(fhbook, Mid(LineRead, 1, InStr(LineRead, ",") - 1) & Chr(1) & Mid(LineRead, InStr(LineRead, ",") + 1))
+            ' A line without a comma, such as a blank last line, holds no entry and is skipped.
+            If InStr(LineRead, ",") > 0 Then PrintLine(fhbook, Mid(LineRead, 1, InStr(LineRead, ",") - 1) & Chr(1) & Mid(LineRead, InStr(LineRead, ",") + 1))
 		Loop 
 		FileClose(fhbook)
 		FileClose(fh)
@@ -195,9 +196,9 @@ Public Class AddBookFrm
 
         Do While Not EOF(fh)
             LineRead = LineInput(fh)
-            ' Rows with nothing after the first comma have no address and are not written to the
-            ' book.
-            If Mid(LineRead, InStr(LineRead, ",") + 1) <> "" Then
+            ' Rows with no comma, or nothing after the first comma, have no address and are not
+            ' written to the book.
+            If InStr(LineRead, ",") > 0 AndAlso Mid(LineRead, InStr(LineRead, ",") + 1) <> "" Then
                 PrintLine(fhbook, Mid(LineRead, 1, InStr(LineRead, ",") - 1) & Chr(1) & Mid(LineRead, InStr(LineRead, ",") + 1))
             End If
         Loop

@@ -22,9 +22,7 @@ Public Class BBSFrm
         End If
 
         Dim MaxNode As Short
-        Dim MaxNsto As Short
         Dim MaxNode2 As Short
-        Dim MaxNsto2 As Short
         ' A type other than these four writes nothing to SetupFrm but still closes the dialog.
         Select Case BbsTypeConnect
             Case Is = "DIRECT"
@@ -103,8 +101,8 @@ Public Class BBSFrm
                 If Node5Txt.Text <> vbNullString Then MaxNode = 4
 
                 ' The first disconnect command and first prompt are required. Later ones are
-                ' optional and counted separately from the nodes, so the three arrays can have
-                ' different lengths.
+                ' optional, but each node gets a slot in all three arrays, as Load and the
+                ' disconnect through the nodes read them by node number; an empty one stays Nothing.
                 If NodeDisCmd1Txt.Text = vbNullString Then
                     MsgBox("Node Disconnect Command is missing", MsgBoxStyle.Information)
                     Exit Sub
@@ -113,18 +111,6 @@ Public Class BBSFrm
                     MsgBox("Node Prompt is missing.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
-                MaxNsto = 0
-                If NodeDisCmd2Txt.Text <> vbNullString Then MaxNsto = 1
-                If NodeDisCmd3Txt.Text <> vbNullString Then MaxNsto = 2
-                If NodeDisCmd4Txt.Text <> vbNullString Then MaxNsto = 3
-                If NodeDisCmd5Txt.Text <> vbNullString Then MaxNsto = 4
-
-                MaxNsto2 = 0
-                If NodeProm2Txt.Text <> vbNullString Then MaxNsto2 = 1
-                If NodeProm3Txt.Text <> vbNullString Then MaxNsto2 = 2
-                If NodeProm4Txt.Text <> vbNullString Then MaxNsto2 = 3
-                If NodeProm5Txt.Text <> vbNullString Then MaxNsto2 = 4
-
 
                 ReDim BbsNode(MaxNode)
                 BbsNode(0) = Node1Txt.Text.ToUpper
@@ -133,14 +119,14 @@ Public Class BBSFrm
                 If Node4Txt.Text <> vbNullString Then BbsNode(3) = Node4Txt.Text.ToUpper
                 If Node5Txt.Text <> vbNullString Then BbsNode(4) = Node5Txt.Text.ToUpper
 
-                ReDim BbsNodeDisCmd(MaxNsto)
+                ReDim BbsNodeDisCmd(MaxNode)
                 BbsNodeDisCmd(0) = NodeDisCmd1Txt.Text.ToUpper
                 If NodeDisCmd2Txt.Text <> vbNullString Then BbsNodeDisCmd(1) = NodeDisCmd2Txt.Text.ToUpper
                 If NodeDisCmd3Txt.Text <> vbNullString Then BbsNodeDisCmd(2) = NodeDisCmd3Txt.Text.ToUpper
                 If NodeDisCmd4Txt.Text <> vbNullString Then BbsNodeDisCmd(3) = NodeDisCmd4Txt.Text.ToUpper
                 If NodeDisCmd5Txt.Text <> vbNullString Then BbsNodeDisCmd(4) = NodeDisCmd5Txt.Text.ToUpper
 
-                ReDim BbsNodePrompt(MaxNsto2)
+                ReDim BbsNodePrompt(MaxNode)
                 BbsNodePrompt(0) = NodeProm1Txt.Text.ToUpper
                 If NodeProm2Txt.Text <> vbNullString Then BbsNodePrompt(1) = NodeProm2Txt.Text.ToUpper
                 If NodeProm3Txt.Text <> vbNullString Then BbsNodePrompt(2) = NodeProm3Txt.Text.ToUpper

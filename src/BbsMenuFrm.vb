@@ -18,26 +18,32 @@ Public Class BbsMenuFrm
             'Open BBS Definition File
             F = FreeFile()
             FileOpen(F, OpenFileDialog1.FileName, OpenMode.Input)
-            ' Lines are read in the exact order SaveCmd writes them, so the file must hold at
-            ' least sixteen lines, and adding or reordering a field means changing both methods
-            ' together.
-            BbsIdTxt.Text = LineInput(F)
-            BbsPromptTxt.Text = LineInput(F)
-            ListMineTxt.Text = LineInput(F)
-            SendMsgTxt.Text = LineInput(F)
-            RemMyMsgTxt.Text = LineInput(F)
-            ReadMsgTxt.Text = LineInput(F)
-            SendBullTxt.Text = LineInput(F)
-            BbsDisTxt.Text = LineInput(F)
-            EndOFMsgTxt.Text = LineInput(F)
-            MsgNumTxt.Text = LineInput(F)
-            SendSubTxt.Text = LineInput(F)
-            EnterBodyTxt.Text = LineInput(F)
-            FromTxt.Text = LineInput(F)
-            ToTxt.Text = LineInput(F)
-            DateTimeTxt.Text = LineInput(F)
-            SubjectTxt.Text = LineInput(F)
-            FileClose(F)
+            ' Lines are read in the exact order SaveCmd writes them, so adding or reordering a
+            ' field means changing both methods together. A file of fewer than sixteen lines is
+            ' reported, and the file is closed either way.
+            Try
+                BbsIdTxt.Text = LineInput(F)
+                BbsPromptTxt.Text = LineInput(F)
+                ListMineTxt.Text = LineInput(F)
+                SendMsgTxt.Text = LineInput(F)
+                RemMyMsgTxt.Text = LineInput(F)
+                ReadMsgTxt.Text = LineInput(F)
+                SendBullTxt.Text = LineInput(F)
+                BbsDisTxt.Text = LineInput(F)
+                EndOFMsgTxt.Text = LineInput(F)
+                MsgNumTxt.Text = LineInput(F)
+                SendSubTxt.Text = LineInput(F)
+                EnterBodyTxt.Text = LineInput(F)
+                FromTxt.Text = LineInput(F)
+                ToTxt.Text = LineInput(F)
+                DateTimeTxt.Text = LineInput(F)
+                SubjectTxt.Text = LineInput(F)
+            Catch ex As IO.EndOfStreamException
+                MsgBox("This is not a BBS Definition File: it holds fewer than sixteen lines.", MsgBoxStyle.Critical, "BelvaRo Define BBS Error")
+                Exit Sub
+            Finally
+                FileClose(F)
+            End Try
 
             GLBbsIdTxt = BbsIdTxt.Text
             GLBbsPromptTxt = BbsPromptTxt.Text

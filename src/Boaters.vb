@@ -1187,4 +1187,12 @@ Module Boaters
         End If
         FileClose(X)
     End Sub
+    ''' <summary>
+    ''' True when the file lies in a folder named INBOX, OUTBOX, SENT or TRASH, in any case, as the
+    ''' mail folders are: mail is not attached from them, and nothing is saved into them.
+    ''' </summary>
+    Public Function InMailFolder(ByVal FileName As String) As Boolean
+        Dim Folders() As String = FileName.Split(New Char() {"\"c, "/"c}, StringSplitOptions.RemoveEmptyEntries)
+        Return Folders.Length > 1 AndAlso InStr("|INBOX|OUTBOX|SENT|TRASH|", "|" & UCase(Folders(Folders.Length - 2)) & "|") > 0
+    End Function
 End Module

@@ -507,19 +507,23 @@ Partial Public Class BoatersMailFrm
                             PacketTextTxt.AppendText(agwdataout)
                         End If
 
-                        ' With Mode cleared, the D handler runs no mail step and sends nothing.
+                        ' With Mode cleared, the D handler runs no mail step and sends nothing. A
+                        ' gateway capture cut off by the drop is closed, and the next session
+                        ' starts at its first step.
                         Boaters.AgwConnectedFlag = False
                         Boaters.AgwConPath = Nothing
                         Boaters.AgwResponce = Nothing
                         Boaters.Mode = Nothing
+                        If MyFileWriter IsNot Nothing Then MyFileWriter.Close()
+                        MailStep = 0
 
                         ' MOVE REMAINING BMF OUTBOX FILES TO SEND AGAIN ON NEXT CONNECT
                         Dim MoveRemainingOutBoxFiles As String
-                        ' Each outbox file gets the .bmf extension again: the full path is cut at
-                        ' its last "." and ".bmf" is added. The next send looks for *.bmf, so it
-                        ' picks these files up. A file already named .bmf is left as it is.
+                        ' Each outbox file gets the .bmf extension again in place of its own. The
+                        ' next send looks for *.bmf, so it picks these files up. A file already
+                        ' named .bmf is left as it is.
                         For Each MoveRemainingOutBoxFiles In Directory.GetFiles(Boaters.DataDirPath & "\outbox\")
-                            If Not MoveRemainingOutBoxFiles.EndsWith(".bmf") Then Rename(MoveRemainingOutBoxFiles, (Mid(MoveRemainingOutBoxFiles, 1, InStrRev(MoveRemainingOutBoxFiles, ".") - 1)) & ".bmf")
+                            If Not MoveRemainingOutBoxFiles.EndsWith(".bmf") Then Rename(MoveRemainingOutBoxFiles, Path.ChangeExtension(MoveRemainingOutBoxFiles, ".bmf"))
 
                         Next
 
@@ -1843,14 +1847,11 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                             MailStep = 2
 
-
-                            ' Exit Sub leaves the "NO-MORE-MESSAGES" test for a later frame.
-                            Exit Sub
-
                         End If
 
                         ' MailStep 2 waits for "NO-MORE-MESSAGES" anywhere in the gathered reply,
-                        ' then writes it all out at once.
+                        ' then writes it all out at once; it may be in the frame that opened the
+                        ' capture file.
                         If MailStep = 2 And InStr(Boaters.AgwResponce, "NO-MORE-MESSAGES") <> Nothing Then
                             MyFileWriter.Write(Boaters.AgwResponce)
                             MyFileWriter.Close()

@@ -54,6 +54,9 @@ Private Sub ConnectMenu_Click(ByVal sender As System.Object, ByVal e As System.E
             AgwConDisFrm.DirectComboTxt.Text = vbNullString
             AgwConDisFrm.ViaComboTxt.Text = vbNullString
         Else
+            ' The dialog is hidden, not disposed, when it closes, and Mono keeps its last result
+            ' when it is shown again: cleared here, closing it with the window's X is no OK.
+            AgwConDisFrm.DialogResult = DialogResult.None
             AgwConDisFrm.ShowDialog()
             If AgwConDisFrm.DialogResult = DialogResult.OK Then
                 ' A direct call takes precedence; the Via text is read only when Direct is empty.

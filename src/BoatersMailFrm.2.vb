@@ -72,19 +72,12 @@ Partial Public Class BoatersMailFrm
             ' collide with an old file that still has that name. Each pass also lists a different
             ' extension from the one it writes, so a renamed file is never listed again. Any .txt
             ' file already in the folder is numbered with the mail.
-            Temp = Dir(DataDirPath & "\inbox\*.txt")
-            Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-            ' Numbers follow the Dir listing order, not the old numbers.
-            JbFileName += 1
-            Rename(DataDirPath & "\inbox\" & Temp, DataDirPath & "\inbox\" & Trim(Str(JbFileName)) & ".bmf")
-            Do Until Temp = ""
-                Temp = Dir()
-                If Not Temp = "" Then
-                    Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-                    JbFileName += 1
-                    Rename(DataDirPath & "\inbox\" & Temp, DataDirPath & "\inbox\" & Trim(Str(JbFileName)) & ".bmf")
-                End If
-            Loop
+            ' Numbers follow the old numbers, not the Dir listing order, so the mail keeps its
+            ' order.
+            For Each Temp In IO.Directory.GetFiles(DataDirPath & "\inbox\", "*.txt").OrderBy(Function(OldName) Val(IO.Path.GetFileName(OldName)))
+                JbFileName += 1
+                Rename(Temp, DataDirPath & "\inbox\" & Trim(Str(JbFileName)) & ".bmf")
+            Next
         End If
         ' JbFileName is not reset between folders, so numbers stay unique across all four. If
         ' inbox holds 3 files, they become 1 to 3, and 2 outbox files become 4 and 5.
@@ -99,18 +92,10 @@ Partial Public Class BoatersMailFrm
                     Rename(DataDirPath & "\outbox\" & Temp, DataDirPath & "\outbox\" & Search & ".txt")
                 End If
             Loop
-            Temp = Dir(DataDirPath & "\outbox\*.txt")
-            Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-            JbFileName += 1
-            Rename(DataDirPath & "\outbox\" & Temp, DataDirPath & "\outbox\" & Trim(Str(JbFileName)) & ".bmf")
-            Do Until Temp = ""
-                Temp = Dir()
-                If Not Temp = "" Then
-                    Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-                    JbFileName += 1
-                    Rename(DataDirPath & "\outbox\" & Temp, DataDirPath & "\outbox\" & Trim(Str(JbFileName)) & ".bmf")
-                End If
-            Loop
+            For Each Temp In IO.Directory.GetFiles(DataDirPath & "\outbox\", "*.txt").OrderBy(Function(OldName) Val(IO.Path.GetFileName(OldName)))
+                JbFileName += 1
+                Rename(Temp, DataDirPath & "\outbox\" & Trim(Str(JbFileName)) & ".bmf")
+            Next
         End If
         Temp = Dir(DataDirPath & "\sent\*.bmf")
         If Not Temp = "" Then
@@ -123,18 +108,10 @@ Partial Public Class BoatersMailFrm
                     Rename(DataDirPath & "\sent\" & Temp, DataDirPath & "\sent\" & Search & ".txt")
                 End If
             Loop
-            Temp = Dir(DataDirPath & "\sent\*.txt")
-            Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-            JbFileName += 1
-            Rename(DataDirPath & "\sent\" & Temp, DataDirPath & "\sent\" & Trim(Str(JbFileName)) & ".bmf")
-            Do Until Temp = ""
-                Temp = Dir()
-                If Not Temp = "" Then
-                    Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-                    JbFileName += 1
-                    Rename(DataDirPath & "\sent\" & Temp, DataDirPath & "\sent\" & Trim(Str(JbFileName)) & ".bmf")
-                End If
-            Loop
+            For Each Temp In IO.Directory.GetFiles(DataDirPath & "\sent\", "*.txt").OrderBy(Function(OldName) Val(IO.Path.GetFileName(OldName)))
+                JbFileName += 1
+                Rename(Temp, DataDirPath & "\sent\" & Trim(Str(JbFileName)) & ".bmf")
+            Next
         End If
         Temp = Dir(DataDirPath & "\trash\*.bmf")
         If Not Temp = "" Then
@@ -147,18 +124,10 @@ Partial Public Class BoatersMailFrm
                     Rename(DataDirPath & "\trash\" & Temp, DataDirPath & "\trash\" & Search & ".txt")
                 End If
             Loop
-            Temp = Dir(DataDirPath & "\trash\*.txt")
-            Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-            JbFileName += 1
-            Rename(DataDirPath & "\trash\" & Temp, DataDirPath & "\trash\" & Trim(Str(JbFileName)) & ".bmf")
-            Do Until Temp = ""
-                Temp = Dir()
-                If Not Temp = "" Then
-                    Search = Mid(Temp, 1, InStr(Temp, ".") - 1)
-                    JbFileName += 1
-                    Rename(DataDirPath & "\trash\" & Temp, DataDirPath & "\trash\" & Trim(Str(JbFileName)) & ".bmf")
-                End If
-            Loop
+            For Each Temp In IO.Directory.GetFiles(DataDirPath & "\trash\", "*.txt").OrderBy(Function(OldName) Val(IO.Path.GetFileName(OldName)))
+                JbFileName += 1
+                Rename(Temp, DataDirPath & "\trash\" & Trim(Str(JbFileName)) & ".bmf")
+            Next
         End If
 
         If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\BelvaRo.ini") Then

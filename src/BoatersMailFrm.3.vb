@@ -102,7 +102,7 @@ Partial Public Class BoatersMailFrm
                     PacketTextTxt.AppendText(vbCrLf & "*** Retry Count Exceeded" & vbCrLf)
                 End If
             Case "TLMOVE"
-                If Data1.Rows.Count = -1 Then
+                If Data1.SelectedRows.Count = 0 Then
                     MsgBox("You first have to select an item using the left mouse button.", 64, "BelvaRo")
                     Exit Sub
                 End If
@@ -172,10 +172,8 @@ Partial Public Class BoatersMailFrm
         SaveFileDialog1.FileName = DefaultFile
         Dim Result As DialogResult = SaveFileDialog1.ShowDialog
         If Result = DialogResult.Cancel Then Exit Sub
-        ' The test is a case-insensitive substring match on the whole chosen path, so any path
-        ' containing one of these words is refused. For example, C:\Presents\note.txt is refused
-        ' because "PRESENTS" contains "SENT".
-        If InStr(UCase(SaveFileDialog1.FileName), "INBOX") = 0 And InStr(UCase(SaveFileDialog1.FileName), "OUTBOX") = 0 And InStr(UCase(SaveFileDialog1.FileName), "SENT") = 0 And InStr(UCase(SaveFileDialog1.FileName), "TRASH") = 0 Then
+        ' Only a mail folder is refused, so C:\Presents\note.txt is saved.
+        If Not InMailFolder(SaveFileDialog1.FileName) Then
             FileCopy(FileAttr, SaveFileDialog1.FileName)
         Else
             MsgBox("You cannot save to the INBOX or OUTBOX or SENT or TRASH Folders. Please try again this time selecting a different folder.", 64, "BelvaRo")

@@ -173,7 +173,7 @@ Partial Public Class BoatersMailFrm
         'Ascii value for Ctrl > D 
         Ctrld = Chr(&H4)
         'read the signature file:
-        If Not My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\signature.txt") = False Then
+        If Not My.Computer.FileSystem.FileExists(DataDirPath & "\signature.txt") = False Then
             B = FreeFile()
             FileOpen(B, DataDirPath & "\signature.txt", OpenMode.Input)
             ' MailHoldTxt is used only as a scratch buffer. The lines are joined with vbCrLf, so

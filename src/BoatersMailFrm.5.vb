@@ -59,19 +59,22 @@ Partial Public Class BoatersMailFrm
         'If boaters mail is disconnected - Reset
         If InStr(UCase(ResponceTxt.Text), "*** DISCONNECTED") Then
             ' Clearing ConnectedToWhat and the buffer keeps the routing blocks below from acting
-            ' on this event.
+            ' on this event. A gateway capture cut off by the drop is closed, and the next session
+            ' starts at its first step.
             ConnectedToWhat = Nothing
+            If MyFileWriter IsNot Nothing Then MyFileWriter.Close()
+            FilesSent = 0
 
             commandstr = Ctrlc & Chr(13)
             SCScom1.Write(commandstr)
             ResponceTxt.Text = ""
 
-            ' Each outbox path is cut at its last "." and given ".bmf", so the whole queue
-            ' matches the *.bmf lookups used for sending. For example, outbox\7.tmp becomes
-            ' outbox\7.bmf. A file already named .bmf is left as it is.
+            ' Each outbox file's extension is changed to ".bmf", so the whole queue matches the
+            ' *.bmf lookups used for sending. For example, outbox\7.tmp becomes outbox\7.bmf. A
+            ' file already named .bmf is left as it is.
             ListOfMailStrs = Directory.GetFiles(DataDirPath & "\outbox\")
             For Each ListOfMailStr In ListOfMailStrs
-                If Not ListOfMailStr.EndsWith(".bmf") Then Rename(ListOfMailStr, Mid(ListOfMailStr, 1, InStrRev(ListOfMailStr, ".") - 1) & ".bmf")
+                If Not ListOfMailStr.EndsWith(".bmf") Then Rename(ListOfMailStr, Path.ChangeExtension(ListOfMailStr, ".bmf"))
             Next
 
         End If
@@ -755,12 +758,12 @@ Partial Public Class BoatersMailFrm
                             ' Write Body of Message to Temp textbox, delete blank lines in mesage.
                             For tempint1 = linecount + 1 To txtTextBox3.Lines.Length - 1
                                 ' In the body, a single blank line is dropped and two in a row
-                                ' become one. Copying stops at a blank line among the last two
-                                ' lines.
+                                ' become one. Copying stops at a blank last line, so the prompt
+                                ' line after a blank line is still copied.
                                 If Len(txtTextBox3.Lines(tempint1)) <> 0 Then
                                     readmailbox.AppendText(txtTextBox3.Lines(tempint1) & vbNewLine)
                                 Else
-                                    If tempint1 + 1 >= txtTextBox3.Lines.Length - 1 Then
+                                    If tempint1 + 1 > txtTextBox3.Lines.Length - 1 Then
                                         Exit For
                                     End If
                                     If Len(txtTextBox3.Lines(tempint1 + 1)) = 0 Then
@@ -1029,14 +1032,14 @@ Partial Public Class BoatersMailFrm
                 End If
 
                 ' "QST" below sets FilesSent to 1 at the end of a call, so the temp writer is
-                ' opened on the next event, and that event returns early.
+                ' opened on the next event.
                 If FilesSent = 1 Then
                     MyFileWriter = New StreamWriter(DataDirPath & "\temp\kb2scs.txt")
                     FilesSent = 2
-                    Exit Sub
                 End If
 
-                ' Once "NO-MORE-MESSAGES" arrives, the whole buffer is saved and split. The first
+                ' Once "NO-MORE-MESSAGES" arrives, in that event or a later one, the whole buffer
+                ' is saved and split. The first
                 ' line is skipped, each message runs to a line starting with "EOF" and becomes
                 ' temp\N.bmf headed by "BELVARO", and a line starting with "NO-MORE-MESSAGES"
                 ' after an EOF ends the split.

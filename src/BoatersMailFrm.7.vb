@@ -132,19 +132,19 @@ Partial Public Class BoatersMailFrm
                         ' The tags include their trailing space ("SMTP: ", "SP ", "SB "), and the
                         ' first line must match exactly, or the file is not moved aside.
                         If OutBxFilName = "SMTP: " Or OutBxFilName = "GATEWAY" Then
-                            ' Replaces everything after the last dot. For example,
+                            ' Replaces the file's extension. For example,
                             ' "outbox\0012.BMF" becomes "outbox\0012.txt".
-                            Rename(OutBoxFileNames, (Mid(OutBoxFileNames, 1, InStrRev(OutBoxFileNames, ".") - 1) & ".txt"))
+                            Rename(OutBoxFileNames, Path.ChangeExtension(OutBoxFileNames, ".txt"))
                         End If
 
                     Case System.Windows.Forms.DialogResult.No
                         If OutBxFilName = "SP " Or OutBxFilName = "SB " Or OutBxFilName = "GATEWAY" Then
-                            Rename(OutBoxFileNames, (Mid(OutBoxFileNames, 1, InStrRev(OutBoxFileNames, ".") - 1) & ".txt"))
+                            Rename(OutBoxFileNames, Path.ChangeExtension(OutBoxFileNames, ".txt"))
                         End If
 
                     Case System.Windows.Forms.DialogResult.Yes
                         If OutBxFilName = "SP " Or OutBxFilName = "SB " Or OutBxFilName = "SMTP: " Then
-                            Rename(OutBoxFileNames, (Mid(OutBoxFileNames, 1, InStrRev(OutBoxFileNames, ".") - 1) & ".txt"))
+                            Rename(OutBoxFileNames, Path.ChangeExtension(OutBoxFileNames, ".txt"))
                         End If
 
                 End Select

@@ -131,10 +131,9 @@ Partial Public Class BoatersMailFrm
                 'now add date: xxxxxx to it
                 numform.Text = ""
                 numform.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
-                ' Find selects the first line break, and the replacement puts the new Date line
-                ' right after the first line of the file.
-                numform.Find(vbCrLf)
-                numform.SelectedText = vbCrLf & "Date: " & TextDate & vbCrLf
+                ' The new Date line goes right after the first line of the file.
+                numform.Select(Len(numform.Lines(0)), 0)
+                numform.SelectedText = vbCrLf & "Date: " & TextDate
                 numform.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
                 numform.Text = ""
             End If

@@ -16,10 +16,9 @@ Public Class CreateMailFrm
         If Response = System.Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
-        ' This is a case-insensitive substring test on the full path. Any path containing INBOX,
-        ' OUTBOX, SENT or TRASH is refused, including a folder or file name that only contains the
-        ' word, such as "absent.txt".
-        If (InStr(UCase(BoatersMailFrm.OpenFileDialog1.FileName), "INBOX") = 0) And (InStr(UCase(BoatersMailFrm.OpenFileDialog1.FileName), "OUTBOX") = 0) And (InStr(UCase(BoatersMailFrm.OpenFileDialog1.FileName), "SENT") = 0) And (InStr(UCase(BoatersMailFrm.OpenFileDialog1.FileName), "TRASH") = 0) Then
+        ' A file in a mail folder is refused; a name that only contains one of the words, such as
+        ' "absent.txt", is not.
+        If Not InMailFolder(BoatersMailFrm.OpenFileDialog1.FileName) Then
             AttachLst.Items.Add(BoatersMailFrm.OpenFileDialog1.FileName)
         Else
             MsgBox("You cannot use an E-Mail message as an E-Mail file attachment. Please use the E-Mail Forward command instead.", MsgBoxStyle.Information, "BelvaRo")
@@ -86,12 +85,13 @@ Public Class CreateMailFrm
 
     Private Sub CreateMailFrm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Location and size are saved only in the Normal state, so a maximized or minimized window
-        ' does not overwrite the restore bounds. The state itself is always saved.
+        ' does not overwrite the restore bounds. The state is saved unless minimized, so the form
+        ' never opens unseen.
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             My.Settings.MyCreateLoc = Me.Location
             My.Settings.MyCreateSize = Me.Size
         End If
-        My.Settings.MyCreateState = Me.WindowState
+        If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then My.Settings.MyCreateState = Me.WindowState
 
         ' The inputs and attachment list are cleared only after the settings are saved.
         ToTxt.Text = ""

@@ -100,44 +100,51 @@ Public Class DocumentFrm
         If (Boaters.FormFilePath <> Nothing) Then
             FilePointer = FreeFile()
             FileOpen(FilePointer, Boaters.FormFilePath, OpenMode.Input)
-            FrmFilename = LineInput(FilePointer)
-            While Not EOF(FilePointer)
-                FrmTextBox = NewBox()
-                ' Each size line is converted to Integer on assignment, so a non-numeric line
-                ' throws here.
-                Sizes = LineInput(FilePointer)
-                Temp.X = Sizes
-                Sizes = LineInput(FilePointer)
-                Temp.Y = Sizes
-                Sizes = LineInput(FilePointer)
-                FrmTextBox.Width = Sizes
-                Sizes = LineInput(FilePointer)
-                FrmTextBox.Height = Sizes
+            ' A size line that is not a number, or a missing "End-Of-Text", ends the reading
+            ' with a message, and the file is closed either way.
+            Try
                 FrmFilename = LineInput(FilePointer)
-                Path = Nothing
-                ' A "Blank" record has no "End-Of-Text" line after it. Its box gets a single space
-                ' as text.
-                If (FrmFilename = "Blank") Then
-                    FrmTextBox.Text = " "
-                Else
-                    ' The text lines are joined with vbCrLf. For example, "A" and "B" become "A" &
-                    ' vbCrLf & "B", which SaveFormCmd writes back as the same two lines.
-                    Path = Path & FrmFilename
-                    ' If "End-Of-Text" is missing, LineInput reads past the end of the file and
-                    ' throws.
-                    While (FrmFilename <> "End-Of-Text")
-                        FrmFilename = LineInput(FilePointer)
-                        If (FrmFilename <> "End-Of-Text") Then
-                            Path = Path & vbCrLf & FrmFilename
-                        End If
-                    End While
-                    FrmTextBox.Text = Path
-                End If
-                ' Point is a structure, so the box keeps its own copy and Temp can be reused for
-                ' the next record.
-                FrmTextBox.Location = Temp
-            End While
-            FileClose(FilePointer)
+                While Not EOF(FilePointer)
+                    FrmTextBox = NewBox()
+                    ' Each size line is converted to Integer on assignment, so a non-numeric line
+                    ' throws here.
+                    Sizes = LineInput(FilePointer)
+                    Temp.X = Sizes
+                    Sizes = LineInput(FilePointer)
+                    Temp.Y = Sizes
+                    Sizes = LineInput(FilePointer)
+                    FrmTextBox.Width = Sizes
+                    Sizes = LineInput(FilePointer)
+                    FrmTextBox.Height = Sizes
+                    FrmFilename = LineInput(FilePointer)
+                    Path = Nothing
+                    ' A "Blank" record has no "End-Of-Text" line after it. Its box gets a single
+                    ' space as text.
+                    If (FrmFilename = "Blank") Then
+                        FrmTextBox.Text = " "
+                    Else
+                        ' The text lines are joined with vbCrLf. For example, "A" and "B" become
+                        ' "A" & vbCrLf & "B", which SaveFormCmd writes back as the same two lines.
+                        Path = Path & FrmFilename
+                        ' If "End-Of-Text" is missing, LineInput reads past the end of the file and
+                        ' throws.
+                        While (FrmFilename <> "End-Of-Text")
+                            FrmFilename = LineInput(FilePointer)
+                            If (FrmFilename <> "End-Of-Text") Then
+                                Path = Path & vbCrLf & FrmFilename
+                            End If
+                        End While
+                        FrmTextBox.Text = Path
+                    End If
+                    ' Point is a structure, so the box keeps its own copy and Temp can be reused for
+                    ' the next record.
+                    FrmTextBox.Location = Temp
+                End While
+            Catch ex As Exception
+                MsgBox(ex.Message & vbCrLf & "This form file is damaged. Only the boxes read before the damage are shown.", MsgBoxStyle.Information, "BelvaRo Form Error")
+            Finally
+                FileClose(FilePointer)
+            End Try
         End If
 
     End Sub

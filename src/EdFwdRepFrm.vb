@@ -14,12 +14,8 @@ Public Class EdFwdRepFrm
             ButtonPushed = .OpenFileDialog1.ShowDialog()
             ' 2 is DialogResult.Cancel.
             If ButtonPushed = 2 Then Exit Sub
-            ' The match is on the upper-cased full path. Any file or folder whose name contains
-            ' INBOX, OUTBOX, SENT or TRASH is refused, not only mailbox files.
-            If InStr(UCase(.OpenFileDialog1.FileName), "INBOX") = 0 And _
-            InStr(UCase(.OpenFileDialog1.FileName), "OUTBOX") = 0 And _
-            InStr(UCase(.OpenFileDialog1.FileName), "SENT") = 0 And _
-            InStr(UCase(.OpenFileDialog1.FileName), "TRASH") = 0 Then
+            ' Only a file in a mail folder is refused.
+            If Not InMailFolder(.OpenFileDialog1.FileName) Then
 
                 AttachLst.Items.Add(.OpenFileDialog1.FileName)
             Else
@@ -132,12 +128,12 @@ Public Class EdFwdRepFrm
 
     Private Sub EdFwdRepFrm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Bounds are saved only in Normal state, so a maximized or minimized size never becomes
-        ' the restore size. The state itself is always saved.
+        ' the restore size. The state is saved unless minimized, so the form never opens unseen.
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             My.Settings("MyEdLoc") = Me.Location
             My.Settings("MyEdSize") = Me.Size
         End If
-        My.Settings("MyEdState") = Me.WindowState
+        If Me.WindowState <> FormWindowState.Minimized Then My.Settings("MyEdState") = Me.WindowState
 
         ' Fields are cleared on close, and Load clears them again before decoding.
         ToTxt.Text = ""
@@ -224,8 +220,8 @@ Public Class EdFwdRepFrm
     End Sub
     Private Sub EdFwdRepFrm_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' This deletes every file in the temp folder, not only the ones this form made. Kill
-        ' raises an error when no file matches the pattern.
-        Kill(DataDirPath & "\temp\*.*")
+        ' raises an error when no file matches the pattern, so an empty folder is left alone.
+        If Dir(DataDirPath & "\temp\*.*") <> "" Then Kill(DataDirPath & "\temp\*.*")
     End Sub
 
     Private Sub RemAttachCmd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RemAttachCmd.Click

@@ -455,11 +455,12 @@ Module Email
                     N = A
 
                     ' Example: Content-Disposition: attachment; filename="a.jpg" gives a.jpg.
-                    ' A quote is removed only where it is the first or last character.
+                    ' An opening quote is removed, and the name ends at its closing quote, so
+                    ' parameters after it (filename="a.jpg"; size=100) are dropped.
                     TRecv = Mid(AttFileName, InStr(AttFileName, "=", CompareMethod.Binary) + 1)
                     If InStr(TRecv, Chr(34), CompareMethod.Binary) Then
                         If InStr(TRecv, Chr(34), CompareMethod.Binary) = 1 Then TRecv = Mid(TRecv, 2)
-                        If InStr(TRecv, Chr(34), CompareMethod.Binary) = Len(TRecv) Then TRecv = Mid(TRecv, 1, Len(TRecv) - 1)
+                        If InStr(TRecv, Chr(34), CompareMethod.Binary) Then TRecv = Mid(TRecv, 1, InStr(TRecv, Chr(34), CompareMethod.Binary) - 1)
                     End If
                     ' Keeps only the text after the last \, / or :, so C:\docs\a.jpg becomes
                     ' a.jpg and the file lands directly in the temp folder.
@@ -498,7 +499,9 @@ Module Email
                     FileClose(EFileNumber)
                     N = A
                 End If
-                If N = Linearray.GetUpperBound(0) + 1 Then 'maybe more att
+                ' The last line reached with no closing delimiter there leaves no line for the
+                ' next pass to read, so the mail goes raw.
+                If N = Linearray.GetUpperBound(0) + 1 OrElse (N = Linearray.GetUpperBound(0) AndAlso MixBound & "--" <> Linearray(N)) Then 'maybe more att
                     MsgBox("Error reading E-Mail. BelvaRo will now display the E-mail in raw format", MsgBoxStyle.Critical, "BelvaRo Read Error")
                     FileClose()
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -509,6 +512,8 @@ Module Email
                 ' line after it.
                 A = N 'once thru this could be more than one image or note
             Loop
+            ' Email.txt is closed before it is loaded below, also when no attachment closed it.
+            FileClose(TSendFileName)
         Else  'RAW PRINT
             For A = 1 To Linearray.GetUpperBound(0) 'find blankline
                 If Len(Linearray(A)) = 0 Then
@@ -540,14 +545,18 @@ ForDecode:
                 ' A chunk that is not valid base64 comes back as one zero byte. The attachment
                 ' file is still written, holding only that byte.
                 EMArray = DeCodeBase64(ChunkBody)
+                ' Binary mode writes over a file without shortening it, so a file of the same
+                ' name left in temp by an earlier mail is deleted first.
                 If WhoCalledMe = "READ" Then
                     AttFileName = ReadFrm.AttachedLst.Items(AttDataCnt - 1)
                     EFileNumber = FreeFile()
+                    If My.Computer.FileSystem.FileExists(JbFileName & AttFileName) Then Kill(JbFileName & AttFileName)
                     FileOpen(EFileNumber, JbFileName & AttFileName, OpenMode.Binary)
                     FilePut(EFileNumber, EMArray)
                 Else
                     AttFileName = EdFwdRepFrm.AttachLst.Items(AttDataCnt - 1)
                     EFileNumber = FreeFile()
+                    If My.Computer.FileSystem.FileExists(AttFileName) Then Kill(AttFileName)
                     FileOpen(EFileNumber, AttFileName, OpenMode.Binary)
                     FilePut(EFileNumber, EMArray)
                 End If

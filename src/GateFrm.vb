@@ -9,9 +9,10 @@ Public Class GateFrm
     ''' </summary>
     Private GateTypeConnectHold As String
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' y, z and x end as the upper bounds of the node, disconnect command and prompt arrays.
-        ' Each is the index of the last non-empty field, or 0 when only the first is filled.
-        Dim i, x, y, z As Short
+        ' y ends as the upper bound of the node array, and of the disconnect command and prompt
+        ' arrays for NODES: the index of the last non-empty node field, or 0 when only the first
+        ' is filled.
+        Dim i, y As Short
         ' An empty gateway call sign wipes the stored route and forces DIRECT, whatever mode is
         ' chosen. The DIRECT case below then stores an empty connect command.
         If BbsCallSignTxt.Text = vbNullString Then
@@ -105,8 +106,9 @@ Public Class GateFrm
                     If Node3Txt.Text <> vbNullString Then y = 2
                     If Node4Txt.Text <> vbNullString Then y = 3
                     If Node5Txt.Text <> vbNullString Then y = 4
-                    ' Only the first disconnect command and prompt are required. The rest are
-                    ' counted separately from the nodes, so the three arrays can differ in length.
+                    ' Only the first disconnect command and prompt are required. The rest get a
+                    ' slot for each node, as Load and the disconnect through the nodes read them
+                    ' by node number; an empty one stays Nothing.
                     If NodeDisCmd1Txt.Text = vbNullString Then
                         MsgBox("Node Disconnect Command is missing", MsgBoxStyle.Information)
                         Exit Sub
@@ -114,18 +116,6 @@ Public Class GateFrm
                         MsgBox("Node Prompt is missing.", MsgBoxStyle.Information)
                         Exit Sub
                     Else
-                        z = 0
-                        If NodeDisCmd2Txt.Text <> vbNullString Then z = 1
-                        If NodeDisCmd3Txt.Text <> vbNullString Then z = 2
-                        If NodeDisCmd4Txt.Text <> vbNullString Then z = 3
-                        If NodeDisCmd5Txt.Text <> vbNullString Then z = 4
-
-                        x = 0
-                        If NodeProm2Txt.Text <> vbNullString Then x = 1
-                        If NodeProm3Txt.Text <> vbNullString Then x = 2
-                        If NodeProm4Txt.Text <> vbNullString Then x = 3
-                        If NodeProm5Txt.Text <> vbNullString Then x = 4
-
                         ReDim GateNode(y)
                         GateNode(0) = Node1Txt.Text.ToUpper
                         If Node2Txt.Text <> vbNullString Then GateNode(1) = Node2Txt.Text.ToUpper
@@ -133,14 +123,14 @@ Public Class GateFrm
                         If Node4Txt.Text <> vbNullString Then GateNode(3) = Node4Txt.Text.ToUpper
                         If Node5Txt.Text <> vbNullString Then GateNode(4) = Node5Txt.Text.ToUpper
 
-                        ReDim GateNodeDisCmd(z)
+                        ReDim GateNodeDisCmd(y)
                         GateNodeDisCmd(0) = NodeDisCmd1Txt.Text.ToUpper
                         If NodeDisCmd2Txt.Text <> vbNullString Then GateNodeDisCmd(1) = NodeDisCmd2Txt.Text.ToUpper
                         If NodeDisCmd3Txt.Text <> vbNullString Then GateNodeDisCmd(2) = NodeDisCmd3Txt.Text.ToUpper
                         If NodeDisCmd4Txt.Text <> vbNullString Then GateNodeDisCmd(3) = NodeDisCmd4Txt.Text.ToUpper
                         If NodeDisCmd5Txt.Text <> vbNullString Then GateNodeDisCmd(4) = NodeDisCmd5Txt.Text.ToUpper
 
-                        ReDim GateNodePrompt(x)
+                        ReDim GateNodePrompt(y)
                         GateNodePrompt(0) = NodeProm1Txt.Text.ToUpper
                         If NodeProm2Txt.Text <> vbNullString Then GateNodePrompt(1) = NodeProm2Txt.Text.ToUpper
                         If NodeProm3Txt.Text <> vbNullString Then GateNodePrompt(2) = NodeProm3Txt.Text.ToUpper

@@ -25,9 +25,11 @@ Public Class ImageFrm
         ' space Str adds.
         FileSizeLbl.Text = "File Size " & Trim(Str(filPointer.Length / 1024)) & "K"
         Dim FoundImage As Image
-        ' FromFile keeps the file open until the image is disposed. The box shows a copy of it, as
-        ' Mono's PictureBox draws nothing for the image as loaded.
-        FoundImage = New Bitmap(Image.FromFile(Text))
+        ' FromFile keeps the file open until the image is disposed, so it is disposed once copied.
+        ' The box shows the copy, as Mono's PictureBox draws nothing for the image as loaded.
+        Using Loaded As Image = Image.FromFile(Text)
+            FoundImage = New Bitmap(Loaded)
+        End Using
         PicBox1.Image = FoundImage
     End Sub
 
@@ -39,6 +41,8 @@ Public Class ImageFrm
         Dim amGraphics As Graphics
         amGraphics = Graphics.FromImage(amNewImage)
         amGraphics.DrawImage(amCurrentImage, 0, 0, amNewImage.Width, amNewImage.Height)
+        amGraphics.Dispose()
+        amCurrentImage.Dispose()
         PicBox1.Image = amNewImage
         Dim filPointer As FileInfo
         filPointer = My.Computer.FileSystem.GetFileInfo(Text)
@@ -59,6 +63,8 @@ Public Class ImageFrm
                 PicBox1.Image.Save(Text, System.Drawing.Imaging.ImageFormat.Tiff)
             Case Else
                 MsgBox(filPointer.Extension & " is not a supported file image format")
+                ' Nothing was written to temp, so Save keeps the original file.
+                Text = filPointer.FullName
                 Exit Sub
         End Select
         filPointer = My.Computer.FileSystem.GetFileInfo(Text)
@@ -67,7 +73,8 @@ Public Class ImageFrm
 
     Private Sub SaveCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveCmd.Click
         Dim strSourceFileName As String
-        ' Does nothing when the file at Text no longer exists.
+        ' Does nothing when the file at Text no longer exists. Only the halved copy in temp is
+        ' deleted once saved; the user's own picture stays.
         If My.Computer.FileSystem.FileExists(Text) Then
             Dim filPointer As FileInfo
             filPointer = My.Computer.FileSystem.GetFileInfo(Text)
@@ -79,7 +86,7 @@ Public Class ImageFrm
             BoatersMailFrm.SaveFileDialog1.FileName = strSourceFileName
             If BoatersMailFrm.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 FileCopy(Text, BoatersMailFrm.SaveFileDialog1.FileName)
-                Kill(Text)
+                If Text = Path.Combine(DataDirPath, "temp", strSourceFileName) Then Kill(Text)
             End If
 
         End If

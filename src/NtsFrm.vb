@@ -15,6 +15,7 @@ Public Class NtsFrm
     Private Sub RadioGramsLst_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioGramsLst.DoubleClick
         ' Needs a selected item, since SelectedIndex is -1 when nothing is selected. The stock
         ' text is appended to the message, and the check count is refreshed at once.
+        If RadioGramsLst.SelectedIndex = -1 Then Exit Sub
         MsgTxt.AppendText(CStr(RadioGramsLst.Items(RadioGramsLst.SelectedIndex)))
         Call CheckCompute()
     End Sub
@@ -45,8 +46,12 @@ Public Class NtsFrm
             MsgBox("You first have to enter a Signature. Please do so now and try again.", MsgBoxStyle.Information, "BelvaRo Message missing")
             Exit Sub
         End If
-        ' Saving needs all four of these fields filled. NR, Prec and Handling are not checked
-        ' here, and both combos need a selection before the lines below can read them.
+        If NrTxt.Text = "" Then
+            MsgBox("You first have to enter a NR. Please do so now and try again.", MsgBoxStyle.Information, "BelvaRo NR missing")
+            Exit Sub
+        End If
+        ' Saving needs all five of these fields filled. Prec and Handling are not checked here: a
+        ' combo with no selection writes an empty line.
         frf = FreeFile()
         ' Edit mode overwrites the file it was loaded from. Create mode names the file after NR,
         ' and Output mode replaces any file with the same NR.
@@ -58,8 +63,8 @@ Public Class NtsFrm
         ' One field per line in a fixed order, so any reader of these files must keep the same
         ' order.
         PrintLine(frf, NrTxt.Text)
-        PrintLine(frf, PrecCombo.Items(PrecCombo.SelectedIndex))
-        PrintLine(frf, HandCombo.Items(HandCombo.SelectedIndex))
+        PrintLine(frf, PrecCombo.Text)
+        PrintLine(frf, HandCombo.Text)
         PrintLine(frf, StnOrigTxt.Text)
         PrintLine(frf, CheckTxt.Text)
         PrintLine(frf, PlaceOrigTxt.Text)

@@ -13,12 +13,8 @@ Public Class ReadFrm
         BoatersMailFrm.SaveFileDialog1.FileName = FileName
         Dim DirIsEnter As DialogResult = BoatersMailFrm.SaveFileDialog1.ShowDialog     'display the Save dialog
         If DirIsEnter = Windows.Forms.DialogResult.Cancel Then Exit Sub
-        ' This is a case-insensitive substring test on the whole chosen path. Any path containing
-        ' one of the four words is refused, including a folder named "Sentinel".
-        If InStr(UCase(BoatersMailFrm.SaveFileDialog1.FileName), "INBOX") = 0 _
-        And InStr(UCase(BoatersMailFrm.SaveFileDialog1.FileName), "OUTBOX") = 0 _
-        And InStr(UCase(BoatersMailFrm.SaveFileDialog1.FileName), "SENT") = 0 _
-        And InStr(UCase(BoatersMailFrm.SaveFileDialog1.FileName), "TRASH") = 0 Then
+        ' Only a mail folder is refused, not a folder such as "Sentinel".
+        If Not InMailFolder(BoatersMailFrm.SaveFileDialog1.FileName) Then
             ' The list holds bare file names, and each file must already be extracted into the
             ' temp folder.
             FileCopy(Boaters.DataDirPath & "\temp\" & FileName, BoatersMailFrm.SaveFileDialog1.FileName)
@@ -52,7 +48,7 @@ Public Class ReadFrm
             My.Settings("MyReadLoc") = Me.Location
             My.Settings("MyReadSize") = Me.Size
         End If
-        My.Settings("MyReadState") = Me.WindowState
+        If Me.WindowState <> FormWindowState.Minimized Then My.Settings("MyReadState") = Me.WindowState
     End Sub
 
     Private Sub ReadFrm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -105,8 +101,9 @@ Public Class ReadFrm
     End Sub
 
     Private Sub ReadFrm_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' Removes the attachments extracted to temp while this window was open.
-        Kill(Boaters.DataDirPath & "\temp\*.*")
+        ' Removes the attachments extracted to temp while this window was open. Kill raises an
+        ' error when no file matches, so an empty folder is left alone.
+        If Dir(Boaters.DataDirPath & "\temp\*.*") <> "" Then Kill(Boaters.DataDirPath & "\temp\*.*")
     End Sub
 
     Private Sub PrintCmd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PrintCmd.Click

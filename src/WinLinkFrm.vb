@@ -9,7 +9,7 @@ Public Class WinLinkFrm
     Private Sub OK_Button_Click(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) Handles OK_Button.Click
 
-        Dim SsNodes As Short, j1 As Short, SsDis As Short, SsProm As Short
+        Dim SsNodes As Short, j1 As Short
         ' Comparing a String with Nothing treats Nothing as the empty string, so this is true for
         ' an empty box. An empty callsign resets the stored route to Direct.
         If BbsCallSignTxt.Text = Nothing Then 'refresh setup screen if no BBS call sign entered
@@ -102,7 +102,8 @@ Public Class WinLinkFrm
                 If Node4Txt.Text <> Nothing Then SsNodes = 3
                 If Node5Txt.Text <> Nothing Then SsNodes = 4
                 ' Only the first disconnect command and the first prompt are required. Later ones
-                ' are taken as far as they are filled.
+                ' are taken as far as they are filled, in a slot for each node, as Load and the
+                ' disconnect through the nodes read them by node number.
                 If NodeDisCmd1Txt.Text = Nothing Then
                     MsgBox("Node Disconnect Command is missing", MsgBoxStyle.Information)
                     Exit Sub
@@ -111,17 +112,7 @@ Public Class WinLinkFrm
                     MsgBox("Node Prompt is missing.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
-                SsDis = 0
-                If NodeDisCmd2Txt.Text <> Nothing Then SsDis = 1
-                If NodeDisCmd3Txt.Text <> Nothing Then SsDis = 2
-                If NodeDisCmd4Txt.Text <> Nothing Then SsDis = 3
-                If NodeDisCmd5Txt.Text <> Nothing Then SsDis = 4
-                SsProm = 0
-                If NodeProm2Txt.Text <> Nothing Then SsProm = 1
-                If NodeProm3Txt.Text <> Nothing Then SsProm = 2
-                If NodeProm4Txt.Text <> Nothing Then SsProm = 3
-                If NodeProm5Txt.Text <> Nothing Then SsProm = 4
-                ' The three arrays are sized separately, each to its own last filled field.
+                ' The three arrays are sized alike, to the last filled node field.
                 ReDim Boaters.WinNode(SsNodes)
                 'add values to array 
                 Boaters.WinNode(0) = Node1Txt.Text.ToUpper
@@ -129,13 +120,13 @@ Public Class WinLinkFrm
                 If Node3Txt.Text <> Nothing Then Boaters.WinNode(2) = Node3Txt.Text.ToUpper
                 If Node4Txt.Text <> Nothing Then Boaters.WinNode(3) = Node4Txt.Text.ToUpper
                 If Node5Txt.Text <> Nothing Then Boaters.WinNode(4) = Node5Txt.Text.ToUpper
-                ReDim Boaters.WinNodeDisCmd(SsDis)
+                ReDim Boaters.WinNodeDisCmd(SsNodes)
                 Boaters.WinNodeDisCmd(0) = NodeDisCmd1Txt.Text.ToUpper
                 If NodeDisCmd2Txt.Text <> Nothing Then Boaters.WinNodeDisCmd(1) = NodeDisCmd2Txt.Text.ToUpper
                 If NodeDisCmd3Txt.Text <> Nothing Then Boaters.WinNodeDisCmd(2) = NodeDisCmd3Txt.Text.ToUpper
                 If NodeDisCmd4Txt.Text <> Nothing Then Boaters.WinNodeDisCmd(3) = NodeDisCmd4Txt.Text.ToUpper
                 If NodeDisCmd5Txt.Text <> Nothing Then Boaters.WinNodeDisCmd(4) = NodeDisCmd5Txt.Text.ToUpper
-                ReDim Boaters.WinNodePrompt(SsProm)
+                ReDim Boaters.WinNodePrompt(SsNodes)
                 Boaters.WinNodePrompt(0) = NodeProm1Txt.Text.ToUpper
                 If NodeProm2Txt.Text <> Nothing Then Boaters.WinNodePrompt(1) = NodeProm2Txt.Text.ToUpper
                 If NodeProm3Txt.Text <> Nothing Then Boaters.WinNodePrompt(2) = NodeProm3Txt.Text.ToUpper

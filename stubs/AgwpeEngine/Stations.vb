@@ -327,7 +327,7 @@ End Class
 
 ''' <summary>
 ''' An internet mail gateway: it greets with [GATEWAYSCS]; to [BELVARO] it answers QRU when no mail
-''' waits, or QST, each mail ended by EOF and then NO-MORE-MESSAGES, each in its own frame. After
+''' waits, or QST and then, in one frame, each mail ended by EOF and NO-MORE-MESSAGES. After
 ''' SCS-SENDING-FILE it answers SCS-READY and stores each mail, ended by /EX, until
 ''' [NO-MORE-MESSAGES]; !!!DISCONNECT-FROM-ME!!! ends the link.
 ''' </summary>
@@ -363,11 +363,12 @@ Public Class GatewayStation
                 Exit Sub
             End If
             OnLink.Send("QST" & vbCr)
+            Dim Batch As String = ""
             For Each Waiting In Held
-                OnLink.Send(String.Join(vbCr, File.ReadAllLines(Waiting)) & vbCr & "EOF" & vbCr)
+                Batch &= String.Join(vbCr, File.ReadAllLines(Waiting)) & vbCr & "EOF" & vbCr
                 File.Delete(Waiting)
             Next
-            OnLink.Send("NO-MORE-MESSAGES" & vbCr)
+            OnLink.Send(Batch & "NO-MORE-MESSAGES" & vbCr)
         ElseIf Line = "SCS-SENDING-FILE" Then
             Receiving = New List(Of String)
             OnLink.Send("SCS-READY" & vbCr)

@@ -76,6 +76,19 @@ Public Class AgwTests
         Assert.Equal("You have to select a call sign to connect to or you have to type one in.", Said(1))
         Assert.True(WaitFor(Function() Boaters.AgwConnectedFlag))
         Assert.Equal("N0ECH", Boaters.AgwConPath)
+        Main.DisconnectMenu.PerformClick()
+        Assert.True(WaitFor(Function() Not Boaters.AgwConnectedFlag))
+        ' A Via call with no digipeater is refused, and the window's X then closes the dialog.
+        WhenOpen("AgwConDisFrm", Sub(Form)
+                                     Dim Dialog = DirectCast(Form, AgwConDisFrm)
+                                     Dialog.ViaComboTxt.Text = "n0ech"
+                                     Said = AnswerMsgBox()
+                                     Dialog.OK_Button.PerformClick()
+                                     Dialog.Close()
+                                 End Sub)
+        Main.ConnectMenu.PerformClick()
+        Assert.Equal("You have not entered a node or digi path. This is not allowed", Said(1))
+        Assert.False(Boaters.AgwConnectInProgress)
     End Sub
 
     <Fact>

@@ -2,7 +2,7 @@ Imports BelvaRo
 Imports BelvaRo.My
 
 ''' <summary>
-''' The rules that the mail jobs rest on: EmailSort's date forms, DecodeMime's raw fallback and
+''' The rules that the mail jobs rest on: EmailSort's date forms, DecodeMime's raw fallbacks and
 ''' SendMail1's attachment limits.
 ''' </summary>
 Public Class MailRulesTests
@@ -29,19 +29,25 @@ Public Class MailRulesTests
     End Sub
 
     <Fact>
-    Public Sub DecodeMimeShowsAMailWithoutToRaw()
+    Public Sub DecodeMimeShowsAMailWithoutToOrClosingBoundaryRaw()
         ResetData()
         WriteSettings("DIRECT")
         WriteLines(DataFile("inbox", "1.bmf"), "SP ", "From: alice@w0bbs", "Date: Wed, 05 Mar 2003 15:22:11", "Subject: Broken", "", "No recipient line.")
+        WriteLines(DataFile("inbox", "2.bmf"), "SP ", "From: bob@w1bbs", "Date: Wed, 05 Mar 2003 15:22:11", "To: n0call@w0bbs", "Subject: Cut", "Content-type: multipart/mixed; boundary=""XYZ""", "",
+            "--XYZ", "Content-type: text/plain", "", "First part.", "--XYZ", "Content-type: audio/basic", "", "UklGRg==")
         Dim Main = StartMain()
-        Main.Data1.Rows(0).Selected = True
-        Dim Said = AnswerMsgBox()
-        Dim Read = MyProject.Forms.ReadFrm
-        Read.Show()
-        Assert.Equal("BelvaRo Read Error", Said(0))
-        Assert.True(Read.MailHoldTxt.Visible)
-        Assert.False(Read.ReadMailTxt.Visible)
-        Assert.Contains("No recipient line.", Read.MailHoldTxt.Text)
+        For Each Row As DataGridViewRow In Main.Data1.Rows
+            Main.Data1.ClearSelection()
+            Row.Selected = True
+            Dim Said = AnswerMsgBox()
+            Dim Read = MyProject.Forms.ReadFrm
+            Read.Show()
+            Assert.Equal("BelvaRo Read Error", Said(0))
+            Assert.True(Read.MailHoldTxt.Visible)
+            Assert.False(Read.ReadMailTxt.Visible)
+            Assert.Contains(If(CStr(Row.Cells(1).Value) = "Cut", "UklGRg==", "No recipient line."), Read.MailHoldTxt.Text)
+            Read.Dispose()
+        Next
     End Sub
 
     <Fact>

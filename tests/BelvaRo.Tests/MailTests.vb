@@ -31,8 +31,12 @@ Public Class MailTests
         WriteSettings("DIRECT")
         WriteLines(DataFile("inbox", "1.bmf"), "SP ", "BelvaRo", "From: alice@w0bbs", "Date: Wed, 05 Mar 2003 15:22:11", "To: n0call@w0bbs", "CC: carol@w2bbs", "Subject: Chart", "MIME-version: 1.0",
             "Content-type: multipart/mixed; boundary=""XYZ""", "", "--XYZ", "Content-type: text/plain; charset=US-ASCII", "", "See the chart.", "", "--XYZ", "Content-type: Application/Octet-stream;", " name=""chart.bin""",
-            "Content-transfer-encoding: BASE64", "Content-disposition: attachment; filename=""chart.bin""", "", Convert.ToBase64String({1, 2, 3, 250}), "--XYZ--", "/EX")
-        PutMail("inbox", 2, "bob@w1bbs", "Fuel", "Need diesel.")
+            "Content-transfer-encoding: BASE64", "Content-disposition: attachment; filename=""chart.bin""; size=4", "", Convert.ToBase64String({1, 2, 3, 250}), "--XYZ--", "/EX")
+        ' A multipart mail with no attachment.
+        WriteLines(DataFile("inbox", "2.bmf"), "SP ", "BelvaRo", "From: bob@w1bbs", "Date: Wed, 05 Mar 2003 15:22:11", "To: n0call@w0bbs", "Subject: Fuel", "MIME-version: 1.0",
+            "Content-type: multipart/mixed; boundary=""XYZ""", "", "--XYZ", "Content-type: text/plain; charset=US-ASCII", "", "Need diesel.", "--XYZ--", "/EX")
+        ' Left in temp by an earlier mail with a larger attachment of the same name.
+        File.WriteAllBytes(DataFile("temp", "chart.bin"), New Byte(9) {})
         Dim Main = StartMain()
         Pick(Main, 0)
         Dim Shown As New List(Of String)
@@ -57,26 +61,34 @@ Public Class MailTests
     <Fact>
     Public Sub CreateWritesOutboxMailThatReadShows()
         Dim Main = Start()
-        Dim Attachment = DataFile("log", "chart.bin")
+        Dim Attachment = DataFile("log", "presentation.bin")
         File.WriteAllBytes(Attachment, Enumerable.Range(0, 3000).Select(Function(I) CByte(I Mod 251)).ToArray())
+        Dim Refused As List(Of String) = Nothing
         WhenOpen("CreateMailFrm", Sub(Form)
                                       Dim Create = DirectCast(Form, CreateMailFrm)
+                                      Create.CreateMailTab.SelectedTab = Create.TabPage2
+                                      AnswerFileDialog(DataFile("inbox", "1.bmf"))
+                                      Refused = AnswerMsgBox()
+                                      Create.AddAttachCmd.PerformClick()
+                                      AnswerFileDialog(Attachment)
+                                      Create.AddAttachCmd.PerformClick()
+                                      Create.CreateMailTab.SelectedTab = Create.TabPage1
                                       Create.ToTxt.Text = "alice@w0bbs;bob@w1bbs"
                                       Create.CcTxt.Text = "carol@w2bbs"
                                       Create.SubjectTxt.Text = "Chart"
                                       Create.CreateMailTxt.Text = "Here is the chart."
-                                      Create.AttachLst.Items.Add(Attachment)
                                       Create.SendCmd.PerformClick()
                                   End Sub)
         Main.NewMailMenu_Click(Nothing, Nothing)
+        Assert.StartsWith("You cannot use an E-Mail message as an E-Mail file attachment.", Refused(1))
         Click(Main.OutBoxDirRad)
         Assert.Equal({"alice@w0bbs|Chart", "8"}, {Rows(Main)(0).Substring(0, 17), Main.Data1.Rows(0).Cells(3).Value})
         Pick(Main, 0)
         Dim Read = MyProject.Forms.ReadFrm
         Read.Show()
         Assert.Equal({"alice@w0bbs, bob@w1bbs", "carol@w2bbs", "Chart", "Here is the chart."}, {Read.FromTxt.Text, Read.CcTxt.Text, Read.SubjectTxt.Text, Read.ReadMailTxt.Text.Trim()})
-        Assert.Equal(File.ReadAllBytes(Attachment), File.ReadAllBytes(DataFile("temp", "chart.bin")))
-        Assert.Contains(" name=""chart.bin""; type=Unknown" & vbCrLf & "Content-transfer-encoding: BASE64" & vbCrLf & "Content-disposition: attachment; filename=""chart.bin""", File.ReadAllText(DataFile("outbox", "8.bmf")))
+        Assert.Equal(File.ReadAllBytes(Attachment), File.ReadAllBytes(DataFile("temp", "presentation.bin")))
+        Assert.Contains(" name=""presentation.bin""; type=Unknown" & vbCrLf & "Content-transfer-encoding: BASE64" & vbCrLf & "Content-disposition: attachment; filename=""presentation.bin""", File.ReadAllText(DataFile("outbox", "8.bmf")))
     End Sub
 
     <Fact>

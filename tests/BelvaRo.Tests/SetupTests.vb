@@ -45,6 +45,46 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub NodesRouteWithoutTheLastNodesCommandsOpensAgain()
+        ResetData()
+        MyProject.Forms.SetupFrm.Show()
+        Dim Reopened As New List(Of String)
+        For Each Kind In {"BBSFrm", "WinLinkFrm", "GateFrm"}
+            Dim Dialog As Form = CallByName(MyProject.Forms, Kind, CallType.Get)
+            Dialog.Show()
+            Dim Field = Function(Name As String) Dialog.Controls.Find(Name, True)(0)
+            Field("BbsCallSignTxt").Text = "n0stn"
+            Click(Field("NodesOpt"))
+            Field("Node1Txt").Text = "n1" : Field("NodeDisCmd1Txt").Text = "bye" : Field("NodeProm1Txt").Text = "n1>"
+            Field("Node2Txt").Text = "n2"
+            Click(Field("OK_Button"))
+            Dialog = CallByName(MyProject.Forms, Kind, CallType.Get)
+            Dialog.Show()
+            Reopened.Add(Field("Node2Txt").Text)
+            Dialog.Dispose()
+        Next
+        Assert.Equal({"N2", "N2", "N2"}, Reopened)
+    End Sub
+
+    <Fact>
+    Public Sub AgwSetupNamesABlankOrWrongRadioPort()
+        ResetData()
+        Dim Agw = MyProject.Forms.AgwSetupFrm
+        Agw.Show()
+        Dim Said As New List(Of String)
+        For Each Port In {"", "16"}
+            Agw.AgwPortNumTxt.Text = Port
+            Dim Answer = AnswerMsgBox()
+            Click(Agw.OkCmd)
+            Said.Add(Answer(1))
+        Next
+        Agw.AgwPortNumTxt.Text = "1"
+        Click(Agw.OkCmd)
+        Assert.Equal({"The AGW Radio Port field is blank. Please fill it in.", "Your AGW Radio Port number is less than 1 or greater than 15. Please correct this error."}, Said)
+        Assert.True(Agw.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub OkWithoutBbsRouteIsRefusedAndWritesNothing()
         ResetData()
         Dim Setup = MyProject.Forms.SetupFrm

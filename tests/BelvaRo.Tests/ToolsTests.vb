@@ -70,12 +70,17 @@ Public Class ToolsTests
         Assert.Equal({"#W0BBS", "BBS>", "LM", "SP ", "KM", "R ", "SB ", "B", "[End of Message]", "Msg#", "Subject:", "Enter message", "From:", "To:", "Date:", "Subject:"}, File.ReadAllLines(DataFile("bbs", "w0bbs.txt")))
         Restart()
         Main = StartMain()
+        WriteLines(DataFile("bbs", "short.txt"), "#W0BBS", "BBS>")
         WhenOpen("BbsMenuFrm", Sub(Form)
+                                   AnswerFileDialog(DataFile("bbs", "short.txt"))
+                                   Refused = AnswerMsgBox()
+                                   DirectCast(Form, BbsMenuFrm).OpenCmd.PerformClick()
                                    AnswerFileDialog(DataFile("bbs", "w0bbs.txt"))
                                    DirectCast(Form, BbsMenuFrm).OpenCmd.PerformClick()
                                    DirectCast(Form, BbsMenuFrm).CloseCmd.PerformClick()
                                End Sub)
         Main.BbsMenu.PerformClick()
+        Assert.Equal("This is not a BBS Definition File: it holds fewer than sixteen lines.", Refused(1))
         Assert.Equal({"#W0BBS", "BBS>", "LM", "SP ", "KM", "R ", "SB ", "B", "[End of Message]", "Msg#", "Subject:", "Enter message", "From:", "To:", "Date:", "Subject:"},
                      {Boaters.GLBbsIdTxt, Boaters.GLBbsPromptTxt, Boaters.GLListMineTxt, Boaters.GLSendMsgTxt, Boaters.GLRemMyMsgTxt, Boaters.GLReadMsgTxt, Boaters.GLSendBullTxt, Boaters.GLBbsdisTxt, Boaters.GLEndOFMsgTxt, Boaters.GLMsgNumTxt, Boaters.GLSendSubTxt, Boaters.GLEnterBodyTxt, Boaters.GLFromTxt, Boaters.GLToTxt, Boaters.GLDateTimeTxt, Boaters.GLSubjectTxt})
     End Sub
@@ -145,6 +150,7 @@ Public Class ToolsTests
                                                               Refused = AnswerMsgBox()
                                                               Nts.OkCmd.PerformClick()
                                                               Nts.AddresseTxt.Text = "Lee Sample" & vbCrLf & "12 Dock Road"
+                                                              Click(Nts.RadioGramsLst, "OnDoubleClick")
                                                               Nts.RadioGramsLst.SelectedIndex = 0
                                                               Click(Nts.RadioGramsLst, "OnDoubleClick")
                                                               Said.Add(Nts.CheckTxt.Text)
@@ -155,6 +161,8 @@ Public Class ToolsTests
         Assert.Equal({"BelvaRo Addresse information missing", "7"}, {Refused(0), Said(0)})
         Dim Written = File.ReadAllText(DataFile("formsgout", "1.nts"))
         Assert.StartsWith("1" & vbCrLf & "ROUTINE" & vbCrLf & "None" & vbCrLf & "N0CALL" & vbCrLf & "7" & vbCrLf & "Avalon" & vbCrLf, Written)
+        ' A handling that the list does not hold leaves its combo with no choice.
+        File.WriteAllText(DataFile("formsgout", "1.nts"), Written.Replace(vbCrLf & "None" & vbCrLf, vbCrLf & "HXZ" & vbCrLf))
         Dim Shown As String = Nothing
         WhenOpen("NtsFrm", Sub(Form)
                                Dim Nts = DirectCast(Form, NtsFrm)
@@ -164,7 +172,7 @@ Public Class ToolsTests
         AnswerFileDialog(DataFile("formsgout", "1.nts"))
         Main.EditNtsMenu.PerformClick()
         Assert.Equal("Edit/Read Formated Message|Lee Sample" & vbCrLf & "12 Dock Road|Arrived safely.Everyone safe here. Please don't worry.", Shown)
-        Assert.Equal(Written, File.ReadAllText(DataFile("formsgout", "1.nts")))
+        Assert.Equal(Written.Replace(vbCrLf & "None" & vbCrLf, vbCrLf & vbCrLf), File.ReadAllText(DataFile("formsgout", "1.nts")))
     End Sub
 
     <Fact>
@@ -214,6 +222,17 @@ Public Class ToolsTests
         Main.OpenFormMenu.PerformClick()
         Assert.Equal("{X=0,Y=0,Width=100,Height=20}=Name:" & vbCrLf & "Lee;{X=200,Y=40,Width=150,Height=60}= ", Opened)
         Assert.StartsWith(Saved.Substring(0, Saved.IndexOf("End-Of-Text")), File.ReadAllText(DataFile("log", "again.FRM")))
+        ' A file cut off before its End-Of-Text line is reported, and the form still opens.
+        WriteLines(DataFile("log", "torn.FRM"), "Portrait", "10", "10", "200", "40", "Crew")
+        Dim Damaged As String = Nothing
+        WhenOpen("MessageBoxForm", Sub(Box)
+                                       Damaged = Box.Text
+                                       Box.Close()
+                                       WhenOpen("DocumentFrm", Sub(Document) Document.Close())
+                                   End Sub)
+        AnswerFileDialog(DataFile("log", "torn.FRM"))
+        Main.OpenFormMenu.PerformClick()
+        Assert.Equal("BelvaRo Form Error", Damaged)
     End Sub
 
     <Fact>
@@ -233,6 +252,9 @@ Public Class ToolsTests
                                              Return Shown.GetPixel(0, 0).Name = "ffff0000"
                                          End Function, 3)
                                  Sizes.Add(Shown.GetPixel(0, 0).Name)
+                                 AnswerFileDialog(DataFile("log", "copy.bmp"))
+                                 Viewer.SaveCmd.PerformClick()
+                                 Sizes.Add(CStr(File.Exists(DataFile("log", "boat.bmp"))))
                                  Viewer.HalfCmd.PerformClick()
                                  Sizes.Add(Viewer.PicBox1.Image.Size.ToString())
                                  AnswerFileDialog(DataFile("log", "small.bmp"))
@@ -241,7 +263,7 @@ Public Class ToolsTests
                              End Sub)
         AnswerFileDialog(DataFile("log", "boat.bmp"))
         Main.ImageMenu.PerformClick()
-        Assert.Equal({"File Size " & Trim(Str(New FileInfo(DataFile("log", "boat.bmp")).Length / 1024)) & "K", "ffff0000", "{Width=20, Height=15}"}, Sizes)
+        Assert.Equal({"File Size " & Trim(Str(New FileInfo(DataFile("log", "boat.bmp")).Length / 1024)) & "K", "ffff0000", "True", "{Width=20, Height=15}"}, Sizes)
         Using Saved = Image.FromFile(DataFile("log", "small.bmp"))
             Assert.Equal(New Size(20, 15), Saved.Size)
         End Using
