@@ -35,8 +35,9 @@ Public Class SetupFrm
                 ConBox.Text = CallSign & " VIA " & Join(Node, ",")
             Case "NODES"
                 ConBox.Text = Join(Node, "/") & "/" & CallSign
-                DisBox.Text = Join(DisCmd, "/")
-                PromptBox.Text = Join(Prompt, "/")
+                ' A last node may have no command or prompt; like OK, the text stops before it.
+                DisBox.Text = Join(DisCmd, "/").TrimEnd("/"c)
+                PromptBox.Text = Join(Prompt, "/").TrimEnd("/"c)
         End Select
     End Sub
 
