@@ -1039,10 +1039,9 @@ Partial Public Class BoatersMailFrm
                 End If
 
                 ' Once "NO-MORE-MESSAGES" arrives, in that event or a later one, the whole buffer
-                ' is saved and split. The first
-                ' line is skipped, each message runs to a line starting with "EOF" and becomes
-                ' temp\N.bmf headed by "BELVARO", and a line starting with "NO-MORE-MESSAGES"
-                ' after an EOF ends the split.
+                ' is saved and split. The first line is skipped, each message runs to a line
+                ' starting with "EOF" and becomes temp\N.bmf headed by "BELVARO", and a line
+                ' starting with "NO-MORE-MESSAGES" after an EOF ends the split.
                 If FilesSent = 2 And InStr(ResponceTxt.Text, "NO-MORE-MESSAGES") Then
                     MyFileWriter.Write(ResponceTxt.Text)
                     MyFileWriter.Close()
