@@ -25,8 +25,8 @@ Partial Public Class BoatersMailFrm
     ''' prints.
     ''' </summary>
     Private PrintChar As Integer
-    ' Session state of the serial (.5) and AGW (.10) mail exchanges; each line pairs the two
-    ' transports' names for the same thing.
+    ' Session state of the serial (TncSession) and AGW (AgwSession) mail exchanges; each line
+    ' pairs the two transports' names for the same thing.
     Private JbFileName2, FileNum As Short
     Private JbFileName3, msgfile2 As Short
     Private FilesSent, MailStep As Short

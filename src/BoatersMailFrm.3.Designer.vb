@@ -1,4 +1,0 @@
-Partial Class BoatersMailFrm
-    Inherits System.Windows.Forms.Form
-
-End Class
