@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 
 Partial Public Class BoatersMailFrm
 	Inherits System.Windows.Forms.Form
-    Private x As Short
+    Private BeaconTicks As Short
 
 Private Delegate Sub AddToData1(ByVal Shold As String, ByVal Ssubject As String, ByVal sDate As String, ByVal NameFile As String)
 Private Delegate Sub InsertToData1(ByVal Sfrom As String, ByVal Ssubject As String, ByVal sDate As String, ByVal JbItemIndex As Integer)
@@ -133,12 +133,12 @@ Private Sub AgwBeaconTimer_Tick(ByVal sender As System.Object, ByVal e As System
     ' at the end.
     AgwBeaconTimer.Enabled = False
     Dim bText() As Byte
-    ' x counts ticks, so with AGWBeaconTime 5 a beacon goes out on ticks 5, 10 and 15. The count
-    ' advances even while the port is closed. A beacon time lowered below the count sends at the
-    ' next tick.
-    x += 1
-    If x >= AGWBeaconTime Then
-        x = 0
+    ' BeaconTicks counts ticks, so with AGWBeaconTime 5 a beacon goes out on ticks 5, 10 and 15.
+    ' The count advances even while the port is closed. A beacon time lowered below the count
+    ' sends at the next tick.
+    BeaconTicks += 1
+    If BeaconTicks >= AGWBeaconTime Then
+        BeaconTicks = 0
         ' ASCII encoding turns any non-ASCII character in the beacon into "?".
         bText = System.Text.Encoding.ASCII.GetBytes(MyAgwBeacon & " <BelvaRo>")
         If AgwpePort1.IsOpen Then

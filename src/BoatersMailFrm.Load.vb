@@ -1,8 +1,6 @@
 Partial Public Class BoatersMailFrm
     Inherits System.Windows.Forms.Form
 
-    Private n As String
-
     Private Sub BoatersMailFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Sepset() As Char = {CChar("/")}
         Dim B As Short

@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class BoatersMailFrm
     Inherits System.Windows.Forms.Form
 
-    Private v As DialogResult
+    Private ConQuestionAnswer As DialogResult
 
 #Region " Receive and Send Mail "
 
@@ -38,14 +38,14 @@ Partial Public Class BoatersMailFrm
 
         '       *** RECIEVE MAIL *** RECIEVE MAIL *** RECIEVE MAIL *** RECIEVE MAIL ***
         If WhatMode = "READMAIL" Then
-            ' v is a form field, not a local. The send-mail branch never shows the dialog and
-            ' relies on the answer stored by the last READMAIL call: OK means BBS, No means
-            ' Winlink, Yes means gateway.
-            v = ConQuestionFrm.ShowDialog
-            If v = DialogResult.Cancel Then
+            ' ConQuestionAnswer is a form field, not a local. The send-mail branch never shows the
+            ' dialog and relies on the answer stored by the last READMAIL call: OK means BBS, No
+            ' means Winlink, Yes means gateway.
+            ConQuestionAnswer = ConQuestionFrm.ShowDialog
+            If ConQuestionAnswer = DialogResult.Cancel Then
                 'For User to select to cancel Connect to BBS, WINLINK2000 or Gateway
                 Exit Sub
-            ElseIf v = DialogResult.OK Then
+            ElseIf ConQuestionAnswer = DialogResult.OK Then
 
                 ' These checks run only for a BBS connect (OK). Each failing check overwrites
                 ' ErrMessage, so only the last blank field in this list is reported, and the user
@@ -126,7 +126,7 @@ Partial Public Class BoatersMailFrm
                 ' Messages not meant for the chosen destination get a .txt extension. Dir(*.bmf)
                 ' in the send branch then skips them: the BBS skips SMTP and GATEWAY, Winlink
                 ' skips SP, SB and GATEWAY, and the gateway skips SP, SB and SMTP.
-                Select Case v
+                Select Case ConQuestionAnswer
 
                     Case System.Windows.Forms.DialogResult.OK
                         ' The tags include their trailing space ("SMTP: ", "SP ", "SB "), and the
@@ -152,7 +152,7 @@ Partial Public Class BoatersMailFrm
             Next OutBoxFileNames
 
             'For User to select for read mail using gateway mail syntax
-            If v = DialogResult.Yes Then
+            If ConQuestionAnswer = DialogResult.Yes Then
                 ' The caller's WhatMode changes too, because the parameter is ByRef.
                 WhatMode = "GATEWAY"
             End If
@@ -163,7 +163,7 @@ Partial Public Class BoatersMailFrm
 
             '*** SERIAL AGW START *** SERIAL AGW START *** SERIAL AGW START *** SERIAL AGW START ***
             'For User to select to connect to BBS Serial Agw
-            If v = DialogResult.OK Then
+            If ConQuestionAnswer = DialogResult.OK Then
                 Boaters.ConnectedToWhat = "BBS"
                 'Connect to BBS through Serial Port
                 If SCScom1.IsOpen = True Then
@@ -248,7 +248,7 @@ Partial Public Class BoatersMailFrm
 
             '*** SERIAL AGW START *** SERIAL AGW START *** SERIAL AGW START *** SERIAL AGW START ***
             'For User to select to Connect to WINLINK2000 using Serial Agw
-            If v = DialogResult.No Then
+            If ConQuestionAnswer = DialogResult.No Then
                 ' Same steps as the BBS connect, using the Winlink station, its connect type and
                 ' the WinNode list.
                 Boaters.ConnectedToWhat = "WINLINK"
@@ -327,7 +327,7 @@ Partial Public Class BoatersMailFrm
 
             '*** SERIAL AGW START ***  *** SERIAL AGW START ***  *** SERIAL AGW START *** SERIAL AGW START ***
             '    For User to select to connect to gateway using Serial Agw as the BBS
-            If v = DialogResult.Yes Then
+            If ConQuestionAnswer = DialogResult.Yes Then
                 ' Same steps as the BBS connect, using the gateway, its connect type and the
                 ' GateNode list.
                 Boaters.ConnectedToWhat = "GATEWAY"
@@ -407,9 +407,9 @@ Partial Public Class BoatersMailFrm
             Boaters.JJBNumber = 0
         Else
             '                   *** SEND MAIL ***  *** SEND MAIL ***  *** SEND MAIL ***  *** SEND MAIL ***
-            If v = DialogResult.Yes Then
-                ' Uses the v left by the last READMAIL call. The caller's WhatMode changes here
-                ' too.
+            If ConQuestionAnswer = DialogResult.Yes Then
+                ' Uses the ConQuestionAnswer left by the last READMAIL call. The caller's WhatMode
+                ' changes here too.
                 WhatMode = "GATEWAYSEND"
             End If
 
@@ -465,7 +465,7 @@ Partial Public Class BoatersMailFrm
                 'Disconnect from Winlink2000 with Serial Port
                 'Disconnect from Gateway using Serial Port as the BBS
                 If SCScom1.IsOpen = True Then
-                    If v = DialogResult.Yes Then
+                    If ConQuestionAnswer = DialogResult.Yes Then
                         ' The gateway gets its own disconnect text. A BBS or Winlink station gets
                         ' EmailType.
                         SendThis = "!!!DISCONNECT-FROM-ME!!!" & vbCr
@@ -483,7 +483,7 @@ Partial Public Class BoatersMailFrm
                 'Disconnect from Gateway or BBS with Agwpe Port
                 'Disconnect from Winlink2000 with Agwpe Port
                 If AgwpePort1.IsOpen = True Then
-                    If v = DialogResult.Yes Then
+                    If ConQuestionAnswer = DialogResult.Yes Then
                         SendThis = "!!!DISCONNECT-FROM-ME!!!"
                     Else
                         SendThis = EmailType
@@ -498,7 +498,7 @@ Partial Public Class BoatersMailFrm
             Else
 
                 'Tell the Gateway that a file is being sent
-                If v = DialogResult.Yes Then
+                If ConQuestionAnswer = DialogResult.Yes Then
                     ' For the gateway, only the announcement line is sent here. The .BMF file is
                     ' not opened in this branch.
                     If SCScom1.IsOpen = True Then

@@ -9,7 +9,7 @@ Imports System.Math
 Partial Public Class BoatersMailFrm
     Inherits System.Windows.Forms.Form
 
-    Private w As String
+    Private NtsExplained As String
 
     Private Sub CreateNtsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateNtsMenu.Click
         ' User Clicked Create Formated Message on menu.
@@ -32,9 +32,9 @@ Partial Public Class BoatersMailFrm
         NtsFrm.DayTxt.Text = Trim(Str(DateTime.UtcNow.Day))
         ' Answer our own call for CREATE MESSAGE
         NtsFrm.StnOrigTxt.Text = MyCall
-        ' w is empty only until the first click, so the explanation appears once per instance of
-        ' this form.
-        If w = "" Then
+        ' NtsExplained is empty only until the first click, so the explanation appears once per
+        ' instance of this form.
+        If NtsExplained = "" Then
             MsgBox("This message will only be shown once per activation of this software." & vbCrLf & vbCrLf & _
                    "The Formated Message that BelvaRo creates looks like the ARRL NTS message." & vbCrLf & _
                    "But it is not. I have taken the best parts of the NTS format and used them." & vbCrLf & _
@@ -47,7 +47,7 @@ Partial Public Class BoatersMailFrm
                    MsgBoxStyle.Information, "BelvaRo Formated Message Explanation")
         End If
 
-        w = "Been There Done That"
+        NtsExplained = "Been There Done That"
         NtsFrm.ShowDialog()
     End Sub
 

@@ -11,8 +11,6 @@ Partial Public Class BoatersMailFrm
     Inherits System.Windows.Forms.Form
 #Region "            BoatersMailFrm"
 
-    Private f As Short
-    Private r As String
 #End Region
 #Region "            BoatersMailFrm Methods"
 #Region "            AboutMenu Click"
