@@ -1,5 +1,5 @@
 Public Class AddAddFrm
-    Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CanCmd.Click
+    Private Sub CanCmd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CanCmd.Click
         Me.Dispose()
     End Sub
     Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
@@ -24,7 +24,7 @@ Public Class AddAddFrm
             FileOpen(outFile, DataDirPath & "\addressbook.bmf", OpenMode.Output)
             PrintLine(outFile, NameTxt.Text & Chr(1) & AddressTxt.Text)
         End If
-        FileClose((outFile))
+        FileClose(outFile)
         AddBookFrm.AddressTxt.Text = ""
         AddSort()
         Dispose()

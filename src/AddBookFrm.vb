@@ -28,8 +28,8 @@ Public Class AddBookFrm
 		XII = NameLst.SelectedIndex
 		' NameLst and AddressLst are parallel, so the same index must be removed from both to keep
 		' each name paired with its address.
-		NameLst.Items.RemoveAt((XII))
-		AddressLst.Items.RemoveAt((XII))
+		NameLst.Items.RemoveAt(XII)
+		AddressLst.Items.RemoveAt(XII)
 		
 		If NameLst.Items.Count = 0 Then
 			' When the last entry is removed, the book file is deleted rather than left empty.

@@ -981,7 +981,7 @@ Module Boaters
         BoatersMailFrm.SaveFileDialog1.InitialDirectory = My.Application.Info.DirectoryPath & "\Log"
         If BoatersMailFrm.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim CommFilNum As Short = FreeFile()
-            FileOpen(CommFilNum, CStr(BoatersMailFrm.SaveFileDialog1.FileName), OpenMode.Output)
+            FileOpen(CommFilNum, BoatersMailFrm.SaveFileDialog1.FileName, OpenMode.Output)
             PrintLine(CommFilNum, BoatersMailFrm.PacketTextTxt.Text)
             ' FileClose with no argument closes every file opened with FileOpen, not only the log.
             FileClose()

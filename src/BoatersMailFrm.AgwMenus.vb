@@ -89,7 +89,7 @@ Private Sub ConnectMenu_Click(ByVal sender As System.Object, ByVal e As System.E
                     ReDim sParse(UBound(VPath) - 1)
                     Dim i As Int16
                     For i = 1 To UBound(VPath)
-                        sParse(i - 1) = CStr(VPath(i))
+                        sParse(i - 1) = VPath(i)
                     Next
                     EcomToCall = Mid(AgwConPath, 1, InStr(AgwConPath, ",") - 1)
                     Try

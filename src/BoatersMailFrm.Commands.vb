@@ -103,7 +103,7 @@ Partial Public Class BoatersMailFrm
                 End If
             Case "TLMOVE"
                 If Data1.SelectedRows.Count = 0 Then
-                    MsgBox("You first have to select an item using the left mouse button.", 64, "BelvaRo")
+                    MsgBox("You first have to select an item using the left mouse button.", MsgBoxStyle.Information, "BelvaRo")
                     Exit Sub
                 End If
                 For Each row As DataGridViewRow In Data1.SelectedRows()
@@ -132,7 +132,7 @@ Partial Public Class BoatersMailFrm
         ' Stops here when nothing is selected, so SelectedItem below only comes from a selected
         ' row.
         If Data1.SelectedRows.Count() = 0 Then
-            MsgBox("You first have to select an item using the left mouse button.", 64, "BelvaRo")
+            MsgBox("You first have to select an item using the left mouse button.", MsgBoxStyle.Information, "BelvaRo")
             Exit Sub
         Else
             Select Case DirName
@@ -176,7 +176,7 @@ Partial Public Class BoatersMailFrm
         If Not InMailFolder(SaveFileDialog1.FileName) Then
             FileCopy(FileAttr, SaveFileDialog1.FileName)
         Else
-            MsgBox("You cannot save to the INBOX or OUTBOX or SENT or TRASH Folders. Please try again this time selecting a different folder.", 64, "BelvaRo")
+            MsgBox("You cannot save to the INBOX or OUTBOX or SENT or TRASH Folders. Please try again this time selecting a different folder.", MsgBoxStyle.Information, "BelvaRo")
         End If
     End Sub
     Public Sub SearchMenu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SearchMenu.Click

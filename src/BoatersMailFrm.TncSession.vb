@@ -518,7 +518,7 @@ Partial Public Class BoatersMailFrm
                         If eFilenameStr = Nothing Then
                             JbFileName = JbFileName + 1
                             JbFileName2 = FreeFile()
-                            FileOpen(JbFileName2, DataDirPath & "\inbox\" & CStr(JbFileName) & ".bmf", VB.OpenMode.Output)
+                            FileOpen(JbFileName2, DataDirPath & "\inbox\" & JbFileName & ".bmf", VB.OpenMode.Output)
                             PrintLine(JbFileName2, TextOnlyStr)
                             FileClose(JbFileName2)
                         End If
@@ -798,7 +798,7 @@ Partial Public Class BoatersMailFrm
                             TextOnlyStr = "SMTP: " & vbNewLine & TextOnlyStr
                             JbFileName = JbFileName + 1
                             JbFileName2 = FreeFile()
-                            FileOpen(JbFileName2, DataDirPath & "\inbox\" & CStr(JbFileName) & ".bmf", VB.OpenMode.Output)
+                            FileOpen(JbFileName2, DataDirPath & "\inbox\" & JbFileName & ".bmf", VB.OpenMode.Output)
                             PrintLine(JbFileName2, TextOnlyStr)
                             FileClose(JbFileName2)
                             TextOnlyStr = ""
@@ -1051,7 +1051,7 @@ Partial Public Class BoatersMailFrm
                     ReadLinesStr = LineInput(JbFileName2)
                     JbFileName3 = FreeFile()
                     JbFileName = JbFileName + 1
-                    FileOpen(JbFileName3, DataDirPath & "\temp\" & CStr(JbFileName) & ".bmf", VB.OpenMode.Output)
+                    FileOpen(JbFileName3, DataDirPath & "\temp\" & JbFileName & ".bmf", VB.OpenMode.Output)
                     PrintLine(JbFileName3, "BELVARO")
                     Do While Not EOF(JbFileName2)
                         Do
@@ -1070,7 +1070,7 @@ Partial Public Class BoatersMailFrm
                         End If
                         JbFileName3 = FreeFile()
                         JbFileName = JbFileName + 1
-                        FileOpen(JbFileName3, DataDirPath & "\temp\" & CStr(JbFileName) & ".bmf", VB.OpenMode.Output)
+                        FileOpen(JbFileName3, DataDirPath & "\temp\" & JbFileName & ".bmf", VB.OpenMode.Output)
                         PrintLine(JbFileName3, "BELVARO")
                         PrintLine(JbFileName3, ReadLinesStr)
                     Loop
@@ -1154,7 +1154,7 @@ Partial Public Class BoatersMailFrm
                 If InStr(ResponceTxt.Text, "/EX") Then
                     JbFileName = JbFileName + 1
                     JbFileName2 = FreeFile()
-                    FileOpen(JbFileName2, DataDirPath & "\inbox\" & CStr(JbFileName) & ".bmf", VB.OpenMode.Output)
+                    FileOpen(JbFileName2, DataDirPath & "\inbox\" & JbFileName & ".bmf", VB.OpenMode.Output)
                     Print(JbFileName2, TermTxt.Text)
                     FileClose(JbFileName2)
                     ResponceTxt.Text = ""

@@ -181,8 +181,8 @@ Partial Public Class BoatersMailFrm
             DocumentFrm.PrintDocument1.DefaultPageSettings.Margins.Right = 0
 
             ' This code sets the PANEL to cover the whole printable part of the page
-            DocumentFrm.Panel1.Width = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Width)
-            DocumentFrm.Panel1.Height = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Height)
+            DocumentFrm.Panel1.Width = DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Width
+            DocumentFrm.Panel1.Height = DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Height
 
             FileClose(F2)
             DocumentFrm.ShowDialog()

@@ -9,7 +9,7 @@ Public Class CreateMailAddFrm
 
     End Sub
 
-    Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CanCmd.Click
+    Private Sub CanCmd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CanCmd.Click
 
         ' Cancel empties the selection before disposing the form.
         PrimaryLst.Items.Clear()

@@ -12,8 +12,7 @@ Public Class EdFwdRepFrm
             .OpenFileDialog1.InitialDirectory = My.Application.Info.DirectoryPath & "\"
             .OpenFileDialog1.Title = "BelvaRo Mail Add Attachment Form"
             ButtonPushed = .OpenFileDialog1.ShowDialog()
-            ' 2 is DialogResult.Cancel.
-            If ButtonPushed = 2 Then Exit Sub
+            If ButtonPushed = DialogResult.Cancel Then Exit Sub
             ' Only a file in a mail folder is refused.
             If Not InMailFolder(.OpenFileDialog1.FileName) Then
 

@@ -13,7 +13,7 @@ Public Class JbFlashFrm
         Dim strAgwCallPath As String = Nothing
         'Check AgwPe Port Status once
         If BoatersMailFrm.SCScom1.IsOpen = False And Not BoatersMailFrm.AgwpePort1.IsOpen = True Then
-            MsgBox("The TNC port and the AGWPE port are both closed. You have to open either port first.", 64)
+            MsgBox("The TNC port and the AGWPE port are both closed. You have to open either port first.", MsgBoxStyle.Information)
             Exit Sub
         End If
 
@@ -35,7 +35,7 @@ Public Class JbFlashFrm
                     ' throws.
                     BoatersMailFrm.AgwpePort1.SendAX25Data(CByte(Byte.Parse(MyAgwPortNum) - 1), MyCall, strAgwCallPath, System.Text.Encoding.ASCII.GetBytes(strText))
                 Else
-                    MsgBox("You first have to connect to another station.", 64)
+                    MsgBox("You first have to connect to another station.", MsgBoxStyle.Information)
                 End If
         End Select
     End Sub

@@ -23,8 +23,8 @@ Public Class OrintationFrm
         ' Set after Landscape and the margins, so the bounds follow the chosen orientation; with no
         ' margins they are the printable part of the page. They are in hundredths of an inch and are
         ' used directly as pixels.
-        DocumentFrm.Panel1.Width = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Width)
-        DocumentFrm.Panel1.Height = CInt(DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Height)
+        DocumentFrm.Panel1.Width = DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Width
+        DocumentFrm.Panel1.Height = DocumentFrm.PrintDocument1.DefaultPageSettings.Bounds.Height
 
 
 
