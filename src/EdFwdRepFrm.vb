@@ -26,10 +26,9 @@ Public Class EdFwdRepFrm
 
 
     ''' <summary>
-    ''' This handles AddBookCmd0, the button beside the To box. The CC button is handled by
-    ''' AddBookCmd2_Click.
+    ''' AddBookCmd0 is the button beside the To box; AddBookCmd1 is the one beside the CC box.
     ''' </summary>
-    Private Sub AddBookCmd1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AddBookCmd0.Click
+    Private Sub AddBookCmd0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AddBookCmd0.Click
         Dim i As Short
         ' CreateMailAddFrm is shared by both address buttons, so both of its lists are emptied
         ' before each use.
@@ -63,7 +62,7 @@ Public Class EdFwdRepFrm
     End Sub
 
 
-    Private Sub AddBookCmd2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AddBookCmd1.Click
+    Private Sub AddBookCmd1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AddBookCmd1.Click
         Dim i As Short
         CreateMailAddFrm.PrimaryLst.Items.Clear()
         CreateMailAddFrm.NameLst.Items.Clear()
