@@ -94,7 +94,7 @@ Module Boaters
         Dim MonTxt As String
         Dim DayTxt As String
         Dim TimeTxt As String
-        Dim RowNumber As Short
+        Dim FileNumber As Short
         Dim I As Short
         Dim ToTxt As String = ""
         Dim SubjectTxt As String = ""
@@ -119,12 +119,12 @@ Module Boaters
         If BoatersMailFrm.SentDirRad.Checked = True Then DirectoryChoice = "sent"
         If BoatersMailFrm.TrashDirRad.Checked = True Then DirectoryChoice = "trash"
         BoatersMailFrm.Data1.Rows.Clear()
-        RowNumber = FreeFile()
+        FileNumber = FreeFile()
         MyFileName = Dir(DataDirPath & "\" & DirectoryChoice & "\" & "*.bmf")
         If MyFileName <> "" Then
-            FileOpen(RowNumber, DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, OpenMode.Input)
-            Do Until EOF(RowNumber)
-                TextTxt = LineInput(RowNumber)
+            FileOpen(FileNumber, DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, OpenMode.Input)
+            Do Until EOF(FileNumber)
+                TextTxt = LineInput(FileNumber)
                 ' Values are taken from a fixed column just past "Date: ", "To: ", "From: " or
                 ' "Subject: ". A header written without the space after the colon loses its first
                 ' character.
@@ -141,7 +141,7 @@ Module Boaters
                 ' Subject: line, such as one in a quoted body, cannot overwrite them.
                 If ToTxt <> "" And SubjectTxt <> "" And DateTxt <> "" Then Exit Do
             Loop
-            FileClose(RowNumber)
+            FileClose(FileNumber)
             If ToTxt = "" Then ToTxt = "No From address"
             If SubjectTxt = "" Then SubjectTxt = "No Subject"
             'Check date and if no date add date then
@@ -290,9 +290,9 @@ Module Boaters
                 DateTxt = ""
                 SubjectTxt = ""
                 If MyFileName <> "" Then
-                    FileOpen(RowNumber, DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, OpenMode.Input)
-                    Do Until EOF(1)
-                        TextTxt = LineInput(RowNumber)
+                    FileOpen(FileNumber, DataDirPath & "\" & DirectoryChoice & "\" & MyFileName, OpenMode.Input)
+                    Do Until EOF(FileNumber)
+                        TextTxt = LineInput(FileNumber)
                         If Left(UCase(TextTxt), 5) = "DATE:" Then DateTxt = Mid(TextTxt, 7)
                         If DirectoryChoice = "outbox" Or DirectoryChoice = "sent" Then
                             If Left(UCase(TextTxt), 3) = "TO:" Then ToTxt = Mid(TextTxt, 5)
@@ -302,7 +302,7 @@ Module Boaters
                         If Left(UCase(TextTxt), 8) = "SUBJECT:" Then SubjectTxt = Mid(TextTxt, 10)
                         If DateTxt <> "" And ToTxt <> "" And SubjectTxt <> "" Then Exit Do
                     Loop
-                    FileClose(RowNumber)
+                    FileClose(FileNumber)
                     If ToTxt = "" Then ToTxt = "No From address"
                     If SubjectTxt = "" Then SubjectTxt = "No Subject"
                     'Check date and if no date add date then

@@ -15,19 +15,19 @@ Partial Public Class BoatersMailFrm
         Dim F1 As Short
         Dim month(0 To 12) As String
         Dim PilotFileName, DirName, PilotName As String
-        Dim numform As RichTextBox
+        Dim BufferBox As RichTextBox
         Dim TextInt As Int16
         Dim Day As String
         Dim Realmonth As String
         ' A hidden RichTextBox serves as a buffer to load, edit and save whole files as plain
         ' text. It is disposed at the end.
-        numform = New System.Windows.Forms.RichTextBox
-        numform.Visible = False
+        BufferBox = New System.Windows.Forms.RichTextBox
+        BufferBox.Visible = False
         DirName = ""
         Dim PosAt As Short
         Dim c As String
-        Dim TestTextdate As String
-        TestTextdate = ""
+        Dim FromTxt As String
+        FromTxt = ""
         FromAddress = ""
         Subject = ""
         TextDate = ""
@@ -61,37 +61,37 @@ Partial Public Class BoatersMailFrm
         PilotFileName = Dir(DataDirPath + "\" + DirName + "\" + "*.bmf", vbNormal)
         If PilotFileName <> "" Then
             If DirName = "inbox" Then
-                numform.Text = ""
-                numform.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                BufferBox.Text = ""
+                BufferBox.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
                 ' Headers are rewritten and saved before the file is read below, so the reader
                 ' finds the "From:" and "Subject:" prefixes it looks for on this same pass.
-                PosAt = InStr(numform.Text, "Address    : sysop@cruiseemail.com")
+                PosAt = InStr(BufferBox.Text, "Address    : sysop@cruiseemail.com")
                 If PosAt <> 0 Then
                     ' The new text is padded with spaces to the same 34 characters as the text it
                     ' overwrites, because the Mid statement never changes the length of the
                     ' string, so the rest of the file keeps its place.
-                    Mid$(numform.Text, PosAt, 34) = "From: sysop@cruiseemail.com       "
+                    Mid$(BufferBox.Text, PosAt, 34) = "From: sysop@cruiseemail.com       "
                     Temp = ""
                 End If
-                PosAt = InStr(numform.Text, "Subject    :fleetcode")
+                PosAt = InStr(BufferBox.Text, "Subject    :fleetcode")
                 If PosAt <> 0 Then
                     ' Each subject repair is padded to the length of its search text (21, 20 and
                     ' 19 characters) for the same reason.
-                    Mid$(numform.Text, PosAt, 21) = "Subject: fleetcode   "
+                    Mid$(BufferBox.Text, PosAt, 21) = "Subject: fleetcode   "
                     Temp = ""
                 End If
-                PosAt = InStr(numform.Text, "Subject    :elements")
+                PosAt = InStr(BufferBox.Text, "Subject    :elements")
                 If PosAt <> 0 Then
-                    Mid$(numform.Text, PosAt, 20) = "Subject: elements   "
+                    Mid$(BufferBox.Text, PosAt, 20) = "Subject: elements   "
                     Temp = ""
                 End If
-                PosAt = InStr(numform.Text, "Subject    :weather")
+                PosAt = InStr(BufferBox.Text, "Subject    :weather")
                 If PosAt <> 0 Then
-                    Mid$(numform.Text, PosAt, 19) = "Subject: weather   "
+                    Mid$(BufferBox.Text, PosAt, 19) = "Subject: weather   "
                     Temp = ""
                 End If
-                numform.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
-                numform.Text = ""
+                BufferBox.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                BufferBox.Text = ""
             End If
             FileOpen(F1, DataDirPath + "\" + DirName + "\" + PilotFileName, OpenMode.Input)
             Do Until EOF(F1)
@@ -129,13 +129,13 @@ Partial Public Class BoatersMailFrm
             If TextDate = "" Then
                 TextDate = GetSendDate()
                 'now add date: xxxxxx to it
-                numform.Text = ""
-                numform.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                BufferBox.Text = ""
+                BufferBox.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
                 ' The new Date line goes right after the first line of the file.
-                numform.Select(Len(numform.Lines(0)), 0)
-                numform.SelectedText = vbCrLf & "Date: " & TextDate
-                numform.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
-                numform.Text = ""
+                BufferBox.Select(Len(BufferBox.Lines(0)), 0)
+                BufferBox.SelectedText = vbCrLf & "Date: " & TextDate
+                BufferBox.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                BufferBox.Text = ""
             End If
             Realmonth = ""
             ' Character 4 tells the two date layouts apart: a comma for "Mon, 07 Jan 2001
@@ -192,17 +192,17 @@ Partial Public Class BoatersMailFrm
                 TextDate = GetMydate() 'So I set today's date on it.
             End If
             If InStr(FromAddress, ",") <> 0 Then
-                TestTextdate = Mid$(FromAddress, 1, InStr(FromAddress, ",") - 1)
+                FromTxt = Mid$(FromAddress, 1, InStr(FromAddress, ",") - 1)
             Else
-                TestTextdate = FromAddress
+                FromTxt = FromAddress
             End If
             PilotName = Mid(PilotFileName, 1, Len(PilotFileName) - 4)  'strip .bmf to get name
             If Data1.InvokeRequired Then
                 Dim MyDelegate As New AddToData1(AddressOf AddToData1Hand)
-                Dim args() As Object = {TestTextdate, Subject, TextDate, PilotName}
+                Dim args() As Object = {FromTxt, Subject, TextDate, PilotName}
                 Me.Data1.Invoke(MyDelegate, args)
             Else
-                Me.Data1.Rows.Add(TestTextdate, Subject, TextDate, PilotName)
+                Me.Data1.Rows.Add(FromTxt, Subject, TextDate, PilotName)
             End If
 
             ' Dir() with no arguments returns the next match of the pattern given to the first Dir
@@ -215,31 +215,31 @@ Partial Public Class BoatersMailFrm
                 Subject = ""
                 If PilotFileName <> "" Then
                     If DirName = "inbox" Then
-                        numform.Text = ""
-                        numform.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                        BufferBox.Text = ""
+                        BufferBox.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
                         ' These are the same inbox header repairs as for the first file.
-                        PosAt = InStr(numform.Text, "Address    : sysop@cruiseemail.com")
+                        PosAt = InStr(BufferBox.Text, "Address    : sysop@cruiseemail.com")
                         If PosAt <> 0 Then
-                            Mid$(numform.Text, PosAt, 34) = "From: sysop@cruiseemail.com       "
+                            Mid$(BufferBox.Text, PosAt, 34) = "From: sysop@cruiseemail.com       "
                             Temp = ""
                         End If
-                        PosAt = InStr(numform.Text, "Subject    :fleetcode")
+                        PosAt = InStr(BufferBox.Text, "Subject    :fleetcode")
                         If PosAt <> 0 Then
-                            Mid$(numform.Text, PosAt, 21) = "Subject: fleetcode   "
+                            Mid$(BufferBox.Text, PosAt, 21) = "Subject: fleetcode   "
                             Temp = ""
                         End If
-                        PosAt = InStr(numform.Text, "Subject    :elements")
+                        PosAt = InStr(BufferBox.Text, "Subject    :elements")
                         If PosAt <> 0 Then
-                            Mid$(numform.Text, PosAt, 20) = "Subject: elements   "
+                            Mid$(BufferBox.Text, PosAt, 20) = "Subject: elements   "
                             Temp = ""
                         End If
-                        PosAt = InStr(numform.Text, "Subject    :weather")
+                        PosAt = InStr(BufferBox.Text, "Subject    :weather")
                         If PosAt <> 0 Then
-                            Mid$(numform.Text, PosAt, 19) = "Subject: weather   "
+                            Mid$(BufferBox.Text, PosAt, 19) = "Subject: weather   "
                             Temp = ""
                         End If
-                        numform.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
-                        numform.Text = ""
+                        BufferBox.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                        BufferBox.Text = ""
                     End If
                     FileOpen(F1, DataDirPath + "\" + DirName + "\" + PilotFileName, OpenMode.Input)
                     Do Until EOF(F1)
@@ -274,12 +274,12 @@ Partial Public Class BoatersMailFrm
                     If TextDate = "" Then
                         TextDate = GetSendDate()
                         'now add date: xxxxxx to it
-                        numform.Text = ""
-                        numform.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
-                        numform.Find(vbCrLf)
-                        numform.SelectedText = vbCrLf & "Date: " & TextDate & vbCrLf
-                        numform.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
-                        numform.Text = ""
+                        BufferBox.Text = ""
+                        BufferBox.LoadFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                        BufferBox.Find(vbCrLf)
+                        BufferBox.SelectedText = vbCrLf & "Date: " & TextDate & vbCrLf
+                        BufferBox.SaveFile(DataDirPath + "\" + DirName + "\" + PilotFileName, RichTextBoxStreamType.PlainText)
+                        BufferBox.Text = ""
                     End If
 
 
@@ -332,24 +332,24 @@ Partial Public Class BoatersMailFrm
                     End If
 
                     If InStr(FromAddress, ",") <> 0 Then
-                        TestTextdate = Mid$(FromAddress, 1, InStr(FromAddress, ",") - 1)
+                        FromTxt = Mid$(FromAddress, 1, InStr(FromAddress, ",") - 1)
                     Else
-                        TestTextdate = FromAddress
+                        FromTxt = FromAddress
                     End If
 
                     PilotName = Mid(PilotFileName, 1, Len(PilotFileName) - 4)  'strip .bmf to get name
                     If Data1.InvokeRequired Then
                         Dim MyDelegate As New AddToData1(AddressOf AddToData1Hand)
-                        Dim args() As Object = {TestTextdate, Subject, TextDate, PilotName}
+                        Dim args() As Object = {FromTxt, Subject, TextDate, PilotName}
                         Me.Data1.Invoke(MyDelegate, args)
                     Else
-                        Me.Data1.Rows.Add(TestTextdate, Subject, TextDate, PilotName)
+                        Me.Data1.Rows.Add(FromTxt, Subject, TextDate, PilotName)
                     End If
                 End If
                 PilotFileName = Dir()
             Loop
         End If
-        numform.Dispose()
+        BufferBox.Dispose()
     End Sub
 
     ''' <summary>

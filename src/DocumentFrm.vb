@@ -89,9 +89,9 @@ Public Class DocumentFrm
     '==============================================================================
     Private Sub DocumentFrm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Dim FrmTextBox As TextBox
-        Dim FrmFilename As String = Nothing
+        Dim LineTxt As String = Nothing
         Dim Sizes As Integer = 0
-        Dim Path As String = Nothing
+        Dim BoxText As String = Nothing
         Dim Temp As New Point(0, 0)
         Dim FilePointer As Int16
         ' Layout file format: one header line that is skipped, then records of X, Y, width and
@@ -103,7 +103,7 @@ Public Class DocumentFrm
             ' A size line that is not a number, or a missing "End-Of-Text", ends the reading
             ' with a message, and the file is closed either way.
             Try
-                FrmFilename = LineInput(FilePointer)
+                LineTxt = LineInput(FilePointer)
                 While Not EOF(FilePointer)
                     FrmTextBox = NewBox()
                     ' Each size line is converted to Integer on assignment, so a non-numeric line
@@ -116,25 +116,25 @@ Public Class DocumentFrm
                     FrmTextBox.Width = Sizes
                     Sizes = LineInput(FilePointer)
                     FrmTextBox.Height = Sizes
-                    FrmFilename = LineInput(FilePointer)
-                    Path = Nothing
+                    LineTxt = LineInput(FilePointer)
+                    BoxText = Nothing
                     ' A "Blank" record has no "End-Of-Text" line after it. Its box gets a single
                     ' space as text.
-                    If (FrmFilename = "Blank") Then
+                    If (LineTxt = "Blank") Then
                         FrmTextBox.Text = " "
                     Else
                         ' The text lines are joined with vbCrLf. For example, "A" and "B" become
                         ' "A" & vbCrLf & "B", which SaveFormCmd writes back as the same two lines.
-                        Path = Path & FrmFilename
+                        BoxText = BoxText & LineTxt
                         ' If "End-Of-Text" is missing, LineInput reads past the end of the file and
                         ' throws.
-                        While (FrmFilename <> "End-Of-Text")
-                            FrmFilename = LineInput(FilePointer)
-                            If (FrmFilename <> "End-Of-Text") Then
-                                Path = Path & vbCrLf & FrmFilename
+                        While (LineTxt <> "End-Of-Text")
+                            LineTxt = LineInput(FilePointer)
+                            If (LineTxt <> "End-Of-Text") Then
+                                BoxText = BoxText & vbCrLf & LineTxt
                             End If
                         End While
-                        FrmTextBox.Text = Path
+                        FrmTextBox.Text = BoxText
                     End If
                     ' Point is a structure, so the box keeps its own copy and Temp can be reused for
                     ' the next record.

@@ -158,7 +158,7 @@ Module Email
         Dim TSendFileName As Short
         Dim EFileNumber As Short
         Dim TBody As String = ""
-        Dim JbFileName As String
+        Dim TempFolder As String
         Dim RtOnlyFile As String
         Dim ChunkBody As String = ""
 
@@ -169,7 +169,7 @@ Module Email
         Dim AttDataCnt As Integer
         TRecv = ""
         RtOnlyFile = "Email.txt"
-        JbFileName = DataDirPath & "\temp\"
+        TempFolder = DataDirPath & "\temp\"
         Dim A As Long
         Dim Linearray() As String
 
@@ -180,13 +180,13 @@ Module Email
         Dim djcTemp() As String = EFileName.Split("\"c)
         EFileName = djcTemp(UBound(djcTemp))
 
-        FileCopy(eSource, JbFileName & EFileName)
+        FileCopy(eSource, TempFolder & EFileName)
 
         BoatersMailFrm.MailHoldTxt.Text = ""
-        BoatersMailFrm.MailHoldTxt.LoadFile(JbFileName & EFileName, RichTextBoxStreamType.PlainText)
+        BoatersMailFrm.MailHoldTxt.LoadFile(TempFolder & EFileName, RichTextBoxStreamType.PlainText)
         ' The copy is not needed once loaded; left in temp, a radio receive would move it into
         ' the inbox with the mail it receives there.
-        Kill(JbFileName & EFileName)
+        Kill(TempFolder & EFileName)
         If BoatersMailFrm.MailHoldTxt.Lines.Length = 0 Then
             ' Every raw fallback closes all open files and restores the cursor before RawSub
             ' shows the original file.
@@ -200,7 +200,7 @@ Module Email
         TSendFileName = FreeFile()
         ' Output mode truncates Email.txt. It stays open until a FileClose with no argument
         ' closes every open file number.
-        FileOpen(TSendFileName, JbFileName & RtOnlyFile, OpenMode.Output)
+        FileOpen(TSendFileName, TempFolder & RtOnlyFile, OpenMode.Output)
         ' Date:, From: and To: must all appear somewhere in the text, matched
         ' case-sensitively, or the mail is shown raw.
         If InStr(BoatersMailFrm.MailHoldTxt.Text, "Date:") = 0 Then
@@ -345,7 +345,7 @@ Module Email
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 FileClose()
                 ' Email.txt and email.txt name the same file on Windows.
-                BoatersMailFrm.MailHoldTxt.LoadFile(JbFileName & "email.txt", RichTextBoxStreamType.PlainText)
+                BoatersMailFrm.MailHoldTxt.LoadFile(TempFolder & "email.txt", RichTextBoxStreamType.PlainText)
                 If WhoCalledMe = "READ" Then
                     If EmFolder = "outbox" Or EmFolder = "sent" Then
                         TextRead(ReadFrm.FromTxt, ReadFrm.SubjectTxt, ReadFrm.CcTxt, ReadFrm.ReadMailTxt, "READ-OUTBOX")
@@ -426,7 +426,7 @@ Module Email
                     EMCnt = EMCnt + 1
                     ' Chunks are numbered 1.txt, 2.txt, ... in part order. ForDecode reads
                     ' them back using the same count.
-                    FileOpen(EFileNumber, JbFileName & Trim(Str(EMCnt)) & ".txt", OpenMode.Output)
+                    FileOpen(EFileNumber, TempFolder & Trim(Str(EMCnt)) & ".txt", OpenMode.Output)
                     ' This search is not bounded by the next boundary. It takes the first
                     ' Content-Disposition at or after this Content-Type line.
                     For A = N To Linearray.GetUpperBound(0)
@@ -540,7 +540,7 @@ ForDecode:
             For AttDataCnt = 1 To EMCnt 'Read/Decode File one by one a pass
                 ' Reloading through the hold box gives the whole chunk as one string.
                 ' Convert.FromBase64String skips the line breaks between base64 lines.
-                BoatersMailFrm.MailHoldTxt.LoadFile(JbFileName & Trim(Str(AttDataCnt)) & ".txt", RichTextBoxStreamType.PlainText)
+                BoatersMailFrm.MailHoldTxt.LoadFile(TempFolder & Trim(Str(AttDataCnt)) & ".txt", RichTextBoxStreamType.PlainText)
                 ChunkBody = BoatersMailFrm.MailHoldTxt.Text
                 ' A chunk that is not valid base64 comes back as one zero byte. The attachment
                 ' file is still written, holding only that byte.
@@ -550,8 +550,8 @@ ForDecode:
                 If WhoCalledMe = "READ" Then
                     AttFileName = ReadFrm.AttachedLst.Items(AttDataCnt - 1)
                     EFileNumber = FreeFile()
-                    If My.Computer.FileSystem.FileExists(JbFileName & AttFileName) Then Kill(JbFileName & AttFileName)
-                    FileOpen(EFileNumber, JbFileName & AttFileName, OpenMode.Binary)
+                    If My.Computer.FileSystem.FileExists(TempFolder & AttFileName) Then Kill(TempFolder & AttFileName)
+                    FileOpen(EFileNumber, TempFolder & AttFileName, OpenMode.Binary)
                     FilePut(EFileNumber, EMArray)
                 Else
                     AttFileName = EdFwdRepFrm.AttachLst.Items(AttDataCnt - 1)
@@ -564,7 +564,7 @@ ForDecode:
             Next
         End If
         'load the mail to the email.txt box
-        BoatersMailFrm.MailHoldTxt.LoadFile(JbFileName & "email.txt", RichTextBoxStreamType.PlainText)
+        BoatersMailFrm.MailHoldTxt.LoadFile(TempFolder & "email.txt", RichTextBoxStreamType.PlainText)
         If WhoCalledMe = "READ" Then
             If EmFolder = "outbox" Or EmFolder = "sent" Then
                 TextRead(ReadFrm.FromTxt, ReadFrm.SubjectTxt, ReadFrm.CcTxt, ReadFrm.ReadMailTxt, "READ-OUTBOX")
