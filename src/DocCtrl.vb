@@ -16,13 +16,13 @@ Public Class DocCtrl
     Private Sub TextBoxWidth_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxWidth.ValueChanged
 
         ' The Decimal is narrowed to Integer; the designer's Maximum of 100000 keeps it in range.
-        MyControl.Width = (TextBoxWidth.Value)
+        MyControl.Width = TextBoxWidth.Value
 
     End Sub
 
     Private Sub TextBoxHeight_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxHeight.ValueChanged
 
-        MyControl.Height = (TextBoxHeight.Value)
+        MyControl.Height = TextBoxHeight.Value
 
     End Sub
 
@@ -130,12 +130,12 @@ Public Class DocCtrl
     End Sub
 
     Private Sub TextBoxX_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxX.ValueChanged
-        MyControl.Left = (TextBoxX.Value)
+        MyControl.Left = TextBoxX.Value
 
     End Sub
 
     Private Sub TextBoxY_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxY.ValueChanged
-        MyControl.Top = (TextBoxY.Value)
+        MyControl.Top = TextBoxY.Value
 
     End Sub
 

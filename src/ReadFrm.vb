@@ -176,8 +176,7 @@ L0:
         ' DataDirPath\inbox\42.BMF.
         Dim Num As Integer = BoatersMailFrm.Data1.Rows(BoatersMailFrm.Data1.SelectedRows.Item(0).Index).Cells(3).Value
         Dim MailFile As String = Boaters.DataDirPath & "\" & Folder & "\" & Num & ".BMF"
-        Dim RT As String = "READ"
-        DecodeMime(MailFile, Folder, RT)
+        DecodeMime(MailFile, Folder, "READ")
     End Sub
 
     Private Sub CutMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CutMenu.Click
