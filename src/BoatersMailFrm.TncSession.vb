@@ -413,8 +413,8 @@ Partial Public Class BoatersMailFrm
                     End If
 
                     ' Parses every message in the read reply. Messages are separated by
-                    ' GLEndOFMsgTxt, and label 3 is re-entered once for each marker still in the
-                    ' buffer. BbsKMStr stops this block once the kill command has been sent.
+                    ' GLEndOFMsgTxt, and NextMessage is re-entered once for each marker still in
+                    ' the buffer. BbsKMStr stops this block once the kill command has been sent.
                     If InStr(ResponceTxt.Text, GLBbsPromptTxt) And BbsRMStr = GLReadMsgTxt And BbsKMStr <> GLRemMyMsgTxt Then
                         Dim FromStr As String = Nothing
                         Dim sendDate As String = Nothing
@@ -424,7 +424,8 @@ Partial Public Class BoatersMailFrm
                         linecount = 0
                         tempint1 = 1
 
-3:                      eFilenameStr = Nothing
+NextMessage:
+                        eFilenameStr = Nothing
                         FromStr = Nothing
                         sendDate = Nothing
                         toItem = Nothing
@@ -526,7 +527,7 @@ Partial Public Class BoatersMailFrm
                         tempint1 = 0
                         ' txtReadBox is reused on each pass and disposed only after the last
                         ' message.
-                        If InStr(ResponceTxt.Text, GLEndOFMsgTxt) Then GoTo 3
+                        If InStr(ResponceTxt.Text, GLEndOFMsgTxt) Then GoTo NextMessage
                         ' Zeroing the file number keeps the RETRY and TIMEOUT checks from closing
                         ' it again.
                         JbFileName2 = 0
