@@ -841,10 +841,10 @@ Partial Public Class BoatersMailFrm
 
                                     ' Dir returns the name of the first matching outbox file, or
                                     ' "" when there is none. The pattern has the case the files are
-                                    ' written in, since Mono matches case. sgn2 keeps that name for
-                                    ' the send steps.
-                                    sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
-                                    If sgn2 = "" Then
+                                    ' written in, since Mono matches case. OutboxMsgName keeps that
+                                    ' name for the send steps.
+                                    OutboxMsgName = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
+                                    If OutboxMsgName = "" Then
 
                                         If TermTxt.InvokeRequired Then
                                             Dim d As New UpDateTermTxtMsg(AddressOf UpDateTermTxtMsgHand)
@@ -1152,8 +1152,8 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                 And Boaters.BbsKMStr = Boaters.GLRemMyMsgTxt Then
                                     ' With an empty outbox the session ends here. Otherwise the
                                     ' buffer and mode are cleared and sending starts.
-                                    sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
-                                    If sgn2 = "" Then
+                                    OutboxMsgName = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
+                                    If OutboxMsgName = "" Then
 
                                         If InStr(ShoreCallSign, "/") <> Nothing Then
                                             Boaters.Mode = "DisConNode"
@@ -1197,7 +1197,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                     Boaters.AgwResponce = Nothing
                                     Boaters.Mode = Nothing
                                     MailStep = 0
-                                    sgn2 = Nothing
+                                    OutboxMsgName = Nothing
                                     Recsendmail("SENDMAIL")
                                     Exit Sub
 
@@ -1268,9 +1268,9 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                     If InStr(Boaters.AgwResponce, GLSetBBS) <> Nothing _
                                          And InStr(Boaters.AgwResponce, "No messages pending...") <> Nothing Then
 
-                                        sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
+                                        OutboxMsgName = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
 
-                                        If sgn2 = "" Then
+                                        If OutboxMsgName = "" Then
 
                                             If TermTxt.InvokeRequired Then
                                                 Dim d As New UpDateTermTxtMsg(AddressOf UpDateTermTxtMsgHand)
@@ -1359,7 +1359,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                                         KiloCounter = KiloCounter - 1
 
-                                        ReDim su(KiloCounter)
+                                        ReDim W2kMsgIds(KiloCounter)
 
                                         KByteCounter = 0
 
@@ -1371,7 +1371,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                             KByteCounter = KByteCounter + 1
                                             ' The first 12 characters of each entry are what is
                                             ' sent after "R" to read that message.
-                                            su(KByteCounter) = Mid(NewTermTextbox.Lines(KiloCounter), 1, 12)
+                                            W2kMsgIds(KByteCounter) = Mid(NewTermTextbox.Lines(KiloCounter), 1, 12)
 
                                         Next
 
@@ -1384,15 +1384,15 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                                         If TermTxt.InvokeRequired Then
                                             Dim d1 As New UpDateTermTxtMsg(AddressOf UpDateTermTxtMsgHand)
-                                            TermTxt.Invoke(d1, New Object() {"R " & su(MsgIndex)})
+                                            TermTxt.Invoke(d1, New Object() {"R " & W2kMsgIds(MsgIndex)})
                                         Else
-                                            TermTxt.AppendText("R " & su(MsgIndex))
+                                            TermTxt.AppendText("R " & W2kMsgIds(MsgIndex))
 
                                         End If
 
                                         NewTermTextbox.Dispose()
 
-                                        strtx = "R " + su(MsgIndex) + vbCr
+                                        strtx = "R " + W2kMsgIds(MsgIndex) + vbCr
                                         Dim sendBytes As Byte()
                                         sendBytes = System.Text.Encoding.ASCII.GetBytes(strtx)
                                         AgwpePort1.SendAX25Data(Byte.Parse(Boaters.MyAgwPortNum) - 1, MyCall, Conbyepath, sendBytes)
@@ -1531,20 +1531,20 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                                         MsgIndex = MsgIndex + 1
 
-                                        ' After the last id in su, "KM" is sent, and MailStep 2
-                                        ' waits for the prompt that follows.
-                                        If MsgIndex <= UBound(su) Then
+                                        ' After the last id in W2kMsgIds, "KM" is sent, and MailStep
+                                        ' 2 waits for the prompt that follows.
+                                        If MsgIndex <= UBound(W2kMsgIds) Then
 
                                             If TermTxt.InvokeRequired Then
                                                 Dim d1 As New UpDateTermTxtMsg(AddressOf UpDateTermTxtMsgHand)
-                                                TermTxt.Invoke(d1, New Object() {"R " & su(MsgIndex)})
+                                                TermTxt.Invoke(d1, New Object() {"R " & W2kMsgIds(MsgIndex)})
                                             Else
-                                                TermTxt.AppendText("R " & su(MsgIndex))
+                                                TermTxt.AppendText("R " & W2kMsgIds(MsgIndex))
 
                                             End If
 
                                             Dim sendBytes As Byte()
-                                            sendBytes = System.Text.Encoding.ASCII.GetBytes("R " & su(MsgIndex) + vbCr)
+                                            sendBytes = System.Text.Encoding.ASCII.GetBytes("R " & W2kMsgIds(MsgIndex) + vbCr)
                                             AgwpePort1.SendAX25Data(Byte.Parse(Boaters.MyAgwPortNum) - 1, MyCall, Conbyepath, sendBytes)
                                         Else
 
@@ -1570,8 +1570,8 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
                                         ' all messages are downloaded: send the outbox or disconnect
                                         MailStep = 3
-                                        sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
-                                        If sgn2 = "" Then
+                                        OutboxMsgName = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
+                                        If OutboxMsgName = "" Then
 
 
                                             If InStr(ShoreCallSign, "/") <> Nothing Then
@@ -1614,7 +1614,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                         GLSetBBS = Nothing
                                         Boaters.Mode = ""
                                         MailStep = 0
-                                        sgn2 = ""
+                                        OutboxMsgName = ""
                                         Recsendmail("SENDMAIL")
                                         Exit Sub
 
@@ -1632,11 +1632,11 @@ Redo1b:                             ' LOOP while the data holds another end of m
                         If GLSetBBS = Boaters.GLBbsIdTxt Then
                             LoginStr = Boaters.GLSendSubTxt
                             BodyStr = Boaters.GLEnterBodyTxt
-                            Drompt = Boaters.GLBbsPromptTxt
+                            AgwPromptSign = Boaters.GLBbsPromptTxt
                         Else
                             LoginStr = "Enter subject line for new message:"
                             BodyStr = "Enter the message body ending with /EX on a separate line:"
-                            Drompt = ">"
+                            AgwPromptSign = ">"
                         End If
 
 
@@ -1658,11 +1658,11 @@ Redo1b:                             ' LOOP while the data holds another end of m
                                 ' Every send step calls Dir again and expects the same first file,
                                 ' so the file whose subject went out is the one whose body follows
                                 ' and which is then moved to sent.
-                                sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
+                                OutboxMsgName = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
 
                                 FileNum = FreeFile()
 
-                                FileOpen(FileNum, Boaters.DataDirPath & "\outbox\" & sgn2, OpenMode.Input)
+                                FileOpen(FileNum, Boaters.DataDirPath & "\outbox\" & OutboxMsgName, OpenMode.Input)
 
                                 strtx = ""
                                 ' Mid(strtx, 10) drops "Subject: ", which is 9 characters. Without
@@ -1705,11 +1705,11 @@ Redo1b:                             ' LOOP while the data holds another end of m
                             If InStr(Boaters.AgwResponce, BodyStr) <> Nothing And MailStep = 1 Then
 
 
-                                sgn2 = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
+                                OutboxMsgName = Dir(Boaters.DataDirPath & "\outbox\" & "*.bmf")
 
                                 FileNum = FreeFile()
 
-                                FileOpen(FileNum, Boaters.DataDirPath & "\outbox\" & sgn2, OpenMode.Input)
+                                FileOpen(FileNum, Boaters.DataDirPath & "\outbox\" & OutboxMsgName, OpenMode.Input)
 
                                 ' The first line of the file is read and not sent. Each following
                                 ' line is sent as typed, ending in CR.
@@ -1743,12 +1743,12 @@ Redo1b:                             ' LOOP while the data holds another end of m
 
 
                             ' message accepted: move it to sent and go on with the next one
-                            If InStr(Boaters.AgwResponce, Drompt) <> Nothing And MailStep = 2 Then
+                            If InStr(Boaters.AgwResponce, AgwPromptSign) <> Nothing And MailStep = 2 Then
 
                                 ' FileCopy then Kill moves the message to sent. MailStep 0 and the
                                 ' cleared buffer start the next file at the subject step.
-                                FileCopy(Boaters.DataDirPath & "\outbox\" & sgn2, Boaters.DataDirPath & "\sent\" & sgn2)
-                                Kill(Boaters.DataDirPath & "\outbox\" & sgn2)
+                                FileCopy(Boaters.DataDirPath & "\outbox\" & OutboxMsgName, Boaters.DataDirPath & "\sent\" & OutboxMsgName)
+                                Kill(Boaters.DataDirPath & "\outbox\" & OutboxMsgName)
 
                                 Boaters.AgwResponce = ""
                                 MailStep = 0
@@ -1913,7 +1913,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                             Boaters.AgwResponce = Nothing
                             Boaters.Mode = ""
                             MailStep = 0
-                            sgn2 = ""
+                            OutboxMsgName = ""
                             Recsendmail("SENDMAIL")
 
                             Exit Sub
@@ -1932,7 +1932,7 @@ Redo1b:                             ' LOOP while the data holds another end of m
                             Boaters.AgwResponce = Nothing
                             Boaters.Mode = ""
                             MailStep = 0
-                            sgn2 = ""
+                            OutboxMsgName = ""
                             Recsendmail("SENDMAIL")
                             Exit Sub
 

@@ -30,12 +30,12 @@ Partial Public Class BoatersMailFrm
     Private JbFileName2, FileNum As Short
     Private JbFileName3, msgfile2 As Short
     Private FilesSent, MailStep As Short
-    Private MsgBaseName, sgn2 As String
+    Private MsgBaseName, OutboxMsgName As String
     Private rname, GLSetBBS As String
     Private TempRxCnt1, MsgIndex As Short
-    Private ListOfW2kMsg(), su() As String
+    Private ListOfW2kMsg(), W2kMsgIds() As String
     Private eFilenameStr, wtbLine As String
-    Private LoginStr, BodyStr, promptsign, Drompt As String
+    Private LoginStr, BodyStr, promptsign, AgwPromptSign As String
 
 #End Region
 
