@@ -88,14 +88,11 @@ Module Boaters
         Dim DirectoryChoice As String = ""
         Dim MonArr(12) As String
         Dim MonNum As Short
-        Dim MonName As String
         Dim DateNumber As String
         Dim YearTxt As String
-        Dim MonTxt As String
         Dim DayTxt As String
         Dim TimeTxt As String
         Dim FileNumber As Short
-        Dim I As Short
         Dim ToTxt As String = ""
         Dim SubjectTxt As String = ""
         Dim FromTxt As String

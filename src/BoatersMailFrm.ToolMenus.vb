@@ -58,7 +58,7 @@ Partial Public Class BoatersMailFrm
         OpenFileDialog1.ValidateNames = True
         OpenFileDialog1.InitialDirectory = DataDirPath
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            Dim F2 As Short, s, t As String, x, y As Long
+            Dim F2 As Short, t As String, x As Long
             ' Each LineInput reads the next line, so the reads must stay in the same order as the
             ' saved .nts layout. A file that ends early raises EndOfStreamException.
             F2 = FreeFile() : FileOpen(F2, OpenFileDialog1.FileName, OpenMode.Input)
@@ -160,7 +160,7 @@ Partial Public Class BoatersMailFrm
         OpenFileDialog1.Filter = "BelvaRo Form Files|*.FRM"
 
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            Dim F2 As Short, TextRec, Response As String : Response = Nothing
+            Dim F2 As Short, Response As String : Response = Nothing
             F2 = FreeFile()
             ' set file PATH and NAME in menu for use on MENU > FORM > EDIT PAGE SETUP menu item.
             FormFilePath = OpenFileDialog1.FileName
