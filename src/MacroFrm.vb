@@ -150,11 +150,11 @@ Public Class MacroFrm
                     For I = 1 To UBound(comPath)
                         dest(I - 1) = comPath(I)
                     Next
-                    Dim I2 As String
+                    Dim EcomToCall As String
                     ' The text before the first comma is the destination.
-                    I2 = Mid(AgwConPath, 1, InStr(AgwConPath, ",") - 1)
+                    EcomToCall = Mid(AgwConPath, 1, InStr(AgwConPath, ",") - 1)
                     Try
-                        BoatersMailFrm.AgwpePort1.AX25Connect(CByte(Byte.Parse(MyAgwPortNum) - 1), MyCall, I2, dest)
+                        BoatersMailFrm.AgwpePort1.AX25Connect(CByte(Byte.Parse(MyAgwPortNum) - 1), MyCall, EcomToCall, dest)
                     Catch ex As Exception
                         MsgBox(ex.Message & vbNewLine & "You have to restart BelvaRo or unexpected results may happen.", MsgBoxStyle.Information)
                         AgwConPath = Nothing

@@ -10,7 +10,7 @@ Public Class OutBoxListFrm
         Dim FileNum As Short
         Dim EcomLine As String
         Dim OkPressed As Boolean = True
-        Dim ViaCall As String = Nothing
+        Dim EcomToCall As String = Nothing
         Dim MyError As String = Nothing
         ' Either port is enough. Each line is written to every port that is open.
         If BoatersMailFrm.SCScom1.IsOpen = False And Not BoatersMailFrm.AgwpePort1.IsOpen Then
@@ -32,10 +32,10 @@ Public Class OutBoxListFrm
         ' This first line is never sent. On the first pass it is overwritten by "TEXT".
         EcomLine = LineInput(FileNum)
         If InStr(AgwConPath, ",") = 0 Then
-            ViaCall = AgwConPath
+            EcomToCall = AgwConPath
         Else
             ' Keeps only the first entry of the path, so "A,B,C" gives "A".
-            ViaCall = Mid(AgwConPath, 1, InStr(AgwConPath, ",") - 1)
+            EcomToCall = Mid(AgwConPath, 1, InStr(AgwConPath, ",") - 1)
         End If
         Do Until EOF(FileNum) = True
             If OnlyOnce Then
@@ -55,7 +55,7 @@ Public Class OutBoxListFrm
             If BoatersMailFrm.AgwpePort1.IsOpen Then
                 If AgwConnectedFlag Then
                     ' MyAgwPortNum is 1-based here, so "2" becomes port 1.
-                    BoatersMailFrm.AgwpePort1.SendAX25Data(Byte.Parse(MyAgwPortNum) - 1, MyCall, ViaCall, System.Text.Encoding.ASCII.GetBytes(EcomLine))
+                    BoatersMailFrm.AgwpePort1.SendAX25Data(Byte.Parse(MyAgwPortNum) - 1, MyCall, EcomToCall, System.Text.Encoding.ASCII.GetBytes(EcomLine))
                 Else
 
                     MsgBox("You first have to connect to another station.", MsgBoxStyle.Information)
