@@ -6,7 +6,8 @@ Module Boaters
     'Global Default Directory Information
     Public DataDirPath As String = My.Application.Info.DirectoryPath
     ''' <summary>
-    ''' AddSort uses this to hold its FreeFile number.
+    ''' Index of the NameLst entry that the address book's Edit hands to EditAddFrm. AddSort also
+    ''' uses it to hold its FreeFile number.
     ''' </summary>
     Public XindexNameLst As Short
     ''' <summary>
